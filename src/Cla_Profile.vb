@@ -1,10 +1,10 @@
 Public Class Cla_Profile
-    Public Nuance As Integer
+    Public Property Nuance As Integer
     Public E As Integer
     Public fy As Double
     Public fu As Double
-    Public Norme As Integer
-    Public HS As String
+    Public Property Norme As Integer
+    Public Property HS As String
     Public Section As New Cla_Section()
 
     Public Sub New()
