@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub TB_Q2zzPointLoad_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_Q2zzPointLoad_TextChanged(sender As Object, e As EventArgs) Handles TB_Q2zzPointLoad.TextChanged
         Try
             ' Invalidate only queues a repaint, which runs after this handler returns, so the
             ' drawing shows whatever value ends up stored, even when the parse below fails.
@@ -21,7 +21,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_Q2zzMl_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_Q2zzMl_TextChanged(sender As Object, e As EventArgs) Handles TB_Q2zzMl.TextChanged
         Try
             PB_Q2zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
@@ -36,7 +36,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TB_Q2zzMr_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_Q2zzMr_TextChanged(sender As Object, e As EventArgs) Handles TB_Q2zzMr.TextChanged
         Try
             PB_Q2zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
@@ -54,7 +54,7 @@ Partial Public Class Form1
     ''' Unlike the Q2zz handlers, this one has no drawing to invalidate. The parse and fallback
     ''' rules are the same.
     ''' </summary>
-    Private Sub TB_L_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_L_TextChanged(sender As Object, e As EventArgs) Handles TB_L.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.Longueur = Convert.ToDouble(Replace(TB_L.Text, ",", "."))
@@ -67,7 +67,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_GammaGsup_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_GammaGsup_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaGsup.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.GammaGsup = Convert.ToDouble(Replace(TB_GammaGsup.Text, ",", "."))
@@ -80,7 +80,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_GammaGinf_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_GammaGinf_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaGinf.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.GammaGinf = Convert.ToDouble(Replace(TB_GammaGinf.Text, ",", "."))
@@ -93,7 +93,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_GammaQ_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_GammaQ_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaQ.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.GammaQ = Convert.ToDouble(Replace(TB_GammaQ.Text, ",", "."))
@@ -106,7 +106,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_Psi01_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_Psi01_TextChanged(sender As Object, e As EventArgs) Handles TB_Psi01.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.Psi01 = Convert.ToDouble(Replace(TB_Psi01.Text, ",", "."))
@@ -119,7 +119,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_Psi02_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_Psi02_TextChanged(sender As Object, e As EventArgs) Handles TB_Psi02.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.Psi02 = Convert.ToDouble(Replace(TB_Psi02.Text, ",", "."))
@@ -132,7 +132,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_GammaM0_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_GammaM0_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaM0.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.GammaM0 = Convert.ToDouble(Replace(TB_GammaM0.Text, ",", "."))
@@ -145,7 +145,7 @@ Partial Public Class Form1
         Onglet_res_mode_brouillard()
     End Sub
 
-    Private Sub TB_GammaM1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TB_GammaM1_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaM1.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
                 Poupoutre.GammaM1 = Convert.ToDouble(Replace(TB_GammaM1.Text, ",", "."))
@@ -163,7 +163,7 @@ Partial Public Class Form1
     ''' Writes every entry from Recap_donnees as one "Key = Value" line to a file the user picks.
     ''' Cancelling the dialog writes nothing and leaves Nom_fichier unchanged.
     ''' </summary>
-    Private Sub SaveAsTSMI_Click(sender As Object, e As EventArgs)
+    Private Sub SaveAsTSMI_Click(sender As Object, e As EventArgs) Handles SaveAsTSMI.Click
         Dim Dictio As Dictionary(Of String, String) = Dictionnaire(Langue)
 
         Try
@@ -209,7 +209,7 @@ Partial Public Class Form1
     ''' Reads a .hls file back into the form, one control group at a time, starting with the
     ''' language.
     ''' </summary>
-    Private Sub OpenTSMI_Click(sender As Object, e As EventArgs)
+    Private Sub OpenTSMI_Click(sender As Object, e As EventArgs) Handles OpenTSMI.Click
         'Menu ouvrir un fichier voir dans tutos VBnet
         Try
             Dim dlg As OpenFileDialog = New OpenFileDialog
@@ -507,7 +507,7 @@ Partial Public Class Form1
     ''' Overwrites the current file without asking, or falls back to Save As when no file name is
     ''' known yet.
     ''' </summary>
-    Private Sub SaveTSMI_Click(sender As Object, e As EventArgs)
+    Private Sub SaveTSMI_Click(sender As Object, e As EventArgs) Handles SaveTSMI.Click
         ' Fetched outside the Try, so a failure here is not caught by this handler.
         Dim Dictio As Dictionary(Of String, String) = Dictionnaire(Langue)
 

@@ -39,6 +39,7 @@ Partial Public Class Form1
     ''' unlisted grade, a standard other than 10210 or 10219, or a thickness above the last band.
     ''' </summary>
     Private Sub Attribution_fy_fu()
+        Profile_choisi.E = 210000
         Select Case Profile_choisi.Nuance
             ' No grade chosen, so nothing is assigned.
             Case 0, Nothing

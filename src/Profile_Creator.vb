@@ -31,7 +31,7 @@ Public Class Profile_Creator
         ' HS must match one of the four names exactly. Any other value leaves the designer layout,
         ' including the placeholder texts "RTB_3" to "RTB_5".
         If Profile_choisi.HS = "Rectangular" Then
-            Me.PictureBox.Image() = Image.FromFile(Path_WorkRep & "\Rectangular.png")
+            Me.PictureBox.Image() = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Path_WorkRep & "\Rectangular.png")))
             ' The group box height fits the visible rows, about 26 px each: 164 for five rows, 135
             ' for four, 110 for three, 80 for two.
             Me.GB_Geochar.Size = New System.Drawing.Size(241, 164)
@@ -87,7 +87,7 @@ Public Class Profile_Creator
             Me.TB_5.Text = Profile_choisi.Section.Rayon_out
 
         ElseIf Profile_choisi.HS = "Square" Then
-            Me.PictureBox.Image() = Image.FromFile(Path_WorkRep & "\Square.png")
+            Me.PictureBox.Image() = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Path_WorkRep & "\Square.png")))
             Me.GB_Geochar.Size = New System.Drawing.Size(241, 135)
 
             ' For a square, TB_1 holds the width, TB_2 the thickness, and TB_3 and TB_4 the radii.
@@ -134,7 +134,7 @@ Public Class Profile_Creator
             Me.TB_5.Visible = False
 
         ElseIf Profile_choisi.HS = "Circular" Then
-            Me.PictureBox.Image() = Image.FromFile(Path_WorkRep & "\Circular.png")
+            Me.PictureBox.Image() = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Path_WorkRep & "\Circular.png")))
             Me.GB_Geochar.Size = New System.Drawing.Size(241, 80)
 
             ' For a circular section, the diameter is kept in Hauteur.
@@ -156,7 +156,7 @@ Public Class Profile_Creator
             Me.TB_5.Visible = False
 
         ElseIf Profile_choisi.HS = "Elliptic" Then
-            Me.PictureBox.Image() = Image.FromFile(Path_WorkRep & "\Elliptic.png")
+            Me.PictureBox.Image() = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Path_WorkRep & "\Elliptic.png")))
             Me.GB_Geochar.Size = New System.Drawing.Size(241, 110)
 
             Me.L_1.Text = DIC("EXTHEIGHT")
@@ -210,6 +210,7 @@ Public Class Profile_Creator
                 Profile_choisi.Section.Rayon_out = TB_4.Text
 
             ElseIf Profile_choisi.HS = "Circular" Then
+                Profile_choisi.Section.Largeur = TB_1.Text
                 Profile_choisi.Section.Epaisseur = TB_2.Text
 
 

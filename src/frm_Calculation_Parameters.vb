@@ -119,9 +119,9 @@ Public Class frm_Calculation_Parameters
             ' parsing. For example, with "." configured, "0,5" becomes "0.5", so either key gives
             ' the same text.
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Parametres_calcul.halfwavelength_tolerance = Convert.ToInt32(Replace(TB_RHS_hwtol.Text, ",", "."))
+                Parametres_calcul.halfwavelength_tolerance = Convert.ToDouble(Replace(TB_RHS_hwtol.Text, ",", "."))
             Else
-                Parametres_calcul.halfwavelength_tolerance = Convert.ToInt32(Replace(TB_RHS_hwtol.Text, ".", ","))
+                Parametres_calcul.halfwavelength_tolerance = Convert.ToDouble(Replace(TB_RHS_hwtol.Text, ".", ","))
             End If
         Catch ex As Exception
 
@@ -197,9 +197,9 @@ Public Class frm_Calculation_Parameters
             ' The separator is mapped the same way as the half-wavelength tolerance. A failed
             ' parse leaves alpha unchanged.
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Parametres_calcul.alpha = Convert.ToInt32(Replace(TB_RHS_alpha.Text, ",", "."))
+                Parametres_calcul.alpha = Convert.ToDouble(Replace(TB_RHS_alpha.Text, ",", "."))
             Else
-                Parametres_calcul.alpha = Convert.ToInt32(Replace(TB_RHS_alpha.Text, ".", ","))
+                Parametres_calcul.alpha = Convert.ToDouble(Replace(TB_RHS_alpha.Text, ".", ","))
             End If
         Catch ex As Exception
 
@@ -218,9 +218,9 @@ Public Class frm_Calculation_Parameters
         Try
             ' The separator is mapped the same way as alpha. A failed parse leaves beta unchanged.
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Parametres_calcul.beta = Convert.ToInt32(Replace(TB_RHS_beta.Text, ",", "."))
+                Parametres_calcul.beta = Convert.ToDouble(Replace(TB_RHS_beta.Text, ",", "."))
             Else
-                Parametres_calcul.beta = Convert.ToInt32(Replace(TB_RHS_beta.Text, ".", ","))
+                Parametres_calcul.beta = Convert.ToDouble(Replace(TB_RHS_beta.Text, ".", ","))
             End If
         Catch ex As Exception
 
@@ -248,9 +248,9 @@ Public Class frm_Calculation_Parameters
             ' The separator is mapped the same way as the RHS decimal fields. A failed parse
             ' leaves the parameter unchanged.
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Parametres_calcul.EHS_EL_parameter = Convert.ToInt32(Replace(TB_EHS_par.Text, ",", "."))
+                Parametres_calcul.EHS_EL_parameter = Convert.ToDouble(Replace(TB_EHS_par.Text, ",", "."))
             Else
-                Parametres_calcul.EHS_EL_parameter = Convert.ToInt32(Replace(TB_EHS_par.Text, ".", ","))
+                Parametres_calcul.EHS_EL_parameter = Convert.ToDouble(Replace(TB_EHS_par.Text, ".", ","))
             End If
         Catch ex As Exception
 
@@ -286,9 +286,9 @@ Public Class frm_Calculation_Parameters
             ' The separator is mapped the same way as the RHS alpha. A failed parse leaves
             ' EHS_Pl_alpha unchanged.
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Parametres_calcul.EHS_Pl_alpha = Convert.ToInt32(Replace(TB_EHS_alpha.Text, ",", "."))
+                Parametres_calcul.EHS_Pl_alpha = Convert.ToDouble(Replace(TB_EHS_alpha.Text, ",", "."))
             Else
-                Parametres_calcul.EHS_Pl_alpha = Convert.ToInt32(Replace(TB_EHS_alpha.Text, ".", ","))
+                Parametres_calcul.EHS_Pl_alpha = Convert.ToDouble(Replace(TB_EHS_alpha.Text, ".", ","))
             End If
         Catch ex As Exception
 
@@ -308,9 +308,9 @@ Public Class frm_Calculation_Parameters
             ' The separator is mapped the same way as the RHS beta. A failed parse leaves
             ' EHS_Pl_beta unchanged.
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Parametres_calcul.EHS_Pl_beta = Convert.ToInt32(Replace(TB_EHS_beta.Text, ",", "."))
+                Parametres_calcul.EHS_Pl_beta = Convert.ToDouble(Replace(TB_EHS_beta.Text, ",", "."))
             Else
-                Parametres_calcul.EHS_Pl_beta = Convert.ToInt32(Replace(TB_EHS_beta.Text, ".", ","))
+                Parametres_calcul.EHS_Pl_beta = Convert.ToDouble(Replace(TB_EHS_beta.Text, ".", ","))
             End If
         Catch ex As Exception
 

@@ -1,0 +1,62 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the program as a person would: the start page's ACCEPT, and the modal dialogs that a
+''' click opens, answered from a WinForms timer while they are shown.
+''' </summary>
+Module Ui
+
+    Function OpenMain(Optional french As Boolean = False) As Form1
+        Dim page As New frm_PageDemarrage
+        page.Show()
+        If french Then page.FrenchTSM.PerformClick()
+        page.B_dem.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of Form1).Last
+    End Function
+
+    ''' <summary>
+    ''' Runs action; each modal form that opens meanwhile is given to the next answer in turn.
+    ''' </summary>
+    Sub WithAnswers(action As Action, ParamArray answers() As Action(Of Form))
+        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim nextAnswer = 0
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not seen.Contains(f) AndAlso f.Visible AndAlso nextAnswer < answers.Length Then
+                                       seen.Add(f)
+                                       nextAnswer += 1
+                                       answers(nextAnswer - 1)(f)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Assert.Equal(answers.Length, nextAnswer)
+    End Sub
+
+    Function Click(text As String) As Action(Of Form)
+        Return Sub(f) Controls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Function
+
+    Function Controls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
+    End Function
+
+    Sub Calculate(f As Form1)
+        f.TabControl1.SelectedTab = f.Tab_Res
+        f.B_Calcul.PerformClick()
+    End Sub
+
+    Sub Type(box As TextBox, text As String)
+        box.Text = text
+    End Sub
+
+End Module
