@@ -55,6 +55,18 @@ Module Ui
         f.B_Calcul.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' A dark pixel within one pixel of (x, y).
+    ''' </summary>
+    Function Ink(bmp As Bitmap, x As Double, y As Double) As Boolean
+        For dx = -1 To 1
+            For dy = -1 To 1
+                If bmp.GetPixel(CInt(x) + dx, CInt(y) + dy).R < 100 Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
     Sub Type(box As TextBox, text As String)
         box.Text = text
     End Sub
