@@ -15,25 +15,137 @@ Public Class CalculateTests
     End Sub
 
     <Fact>
-    Public Sub CalculateShowsFiniteLoadFactorsForCircularAndRectangular()
+    Public Sub CalculateShowsTheLoadFactorsAndChecksForEachFamily()
         Dim f = OpenMain()
-        f.LB_Profile.SelectedIndex = 40
         LoadBothAxes(f)
-        Calculate(f)
-        Dim circular = Number(f.TB_ap)
-        For Each box In {f.TB_ae, f.TB_ac, f.TB_loc_rs, f.TB_loc_if, f.TB_acGy, f.TB_glo_rsy, f.TB_glo_if}
-            Number(box)
+        Dim plastic As New List(Of Double)
+        For Each family In {f.RB_CHS, f.RB_EHS, f.RB_SHS, f.RB_RHS}
+            family.Checked = True
+            f.LB_Profile.SelectedIndex = 30
+            Calculate(f)
+            Assert.True(f.B_CalcSheet.Enabled, family.Name)
+            plastic.Add(Number(f.TB_ap))
+            For Each box In {f.TB_ae, f.TB_ac, f.TB_loc_rs, f.TB_loc_if, f.TB_acGy, f.TB_glo_rsy, f.TB_glo_if}
+                Number(box)
+            Next
+            Assert.Contains(If(CDbl(f.TB_loc_if.Text) * CDbl(f.TB_ae.Text) >= 1, "> 1", "< 1"), f.RTB_loc_verif.Text)
+            Assert.Contains("min", f.RTB_glo_verif.Text)
         Next
-        Assert.True(f.B_CalcSheet.Enabled)
+        Assert.Equal(4, plastic.Distinct.Count)
+        ' Other loads, other factors.
+        Type(f.TB_GAxialEffort, "400")
+        Assert.False(f.B_CalcSheet.Enabled)
+        Calculate(f)
+        Assert.NotEqual(plastic.Last, Number(f.TB_ap))
+        f.Close()
+    End Sub
 
-        f.RB_RHS.Checked = True
-        f.LB_Profile.SelectedIndex = 60
+    <Fact>
+    Public Sub APartialFactorOutsideItsRangeShowsTheValidityMessageAndComputesNothing()
+        Dim f = OpenMain()
+        Type(f.TB_GAxialEffort, "100")
+        Type(f.TB_GammaQ, "2.5")
         Calculate(f)
-        Dim rectangular = Number(f.TB_ap)
-        For Each box In {f.TB_ae, f.TB_ac, f.TB_loc_rs, f.TB_loc_if, f.TB_acGy, f.TB_glo_rsy, f.TB_glo_if}
-            Number(box)
+        Assert.True(f.RTB_DomVal.Visible)
+        Assert.Contains("field of validity", f.RTB_DomVal.Text)
+        Assert.Equal("", f.TB_ap.Text)
+        Assert.False(f.B_CalcSheet.Enabled)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PureTensionOnARectangularTubeEndsInTheSolverMessage()
+        Dim f = OpenMain()
+        f.RB_RHS.Checked = True
+        Type(f.TB_GAxialEffort, "-100")
+        Dim shown As String() = Nothing
+        WithAnswers(Sub() Calculate(f),
+                    Sub(d)
+                        shown = DirectCast(d, Dialog1).TB_Lignes.Lines
+                        DirectCast(d, Dialog1).OK_Button.PerformClick()
+                    End Sub)
+        Assert.Contains("alpha_cr = inf; no wall in compression", shown)
+        Assert.Equal(3, shown.Length)
+        Assert.False(f.B_CalcSheet.Enabled)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AnotherCombinationOrPositionShowsThatPairOrNoVerification()
+        Dim f = OpenMain()
+        f.RB_SHS.Checked = True
+        f.CB_GyyDisLoad.Checked = True
+        Type(f.TB_GyyDisLoad, "10")
+        f.CB_Q1yyDisLoad.Checked = True
+        Type(f.TB_Q1yyDisLoad, "10")
+        Calculate(f)
+        Assert.Equal(4, f.CB_Combination.Items.Count)
+        Assert.Equal(11, f.CB_Position.Items.Count)
+        Assert.Equal(5, f.CB_Position.SelectedIndex)
+        f.CB_Combination.SelectedIndex = 3
+        f.CB_Position.SelectedIndex = 2
+        Assert.Equal(Math.Round(Res.alpha_pla(2, 3), 2).ToString, f.TB_ap.Text)
+        Assert.Equal(Math.Round(Res.alpha_ela(2, 3), 2).ToString, f.TB_ae.Text)
+        Assert.NotEqual(Res.alpha_ela(5, 0), Res.alpha_ela(2, 3))
+        Assert.True(f.GB_local.Visible)
+        ' No moment at the support: nothing to verify there.
+        f.CB_Position.SelectedIndex = 0
+        Assert.False(f.GB_local.Visible)
+        Assert.True(f.RTB_Noverif.Visible)
+        Assert.Contains("No verification", f.RTB_Noverif.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheDeformedShapeListDrawsEachOfItsThreeViews()
+        Dim f = OpenMain()
+        f.RB_RHS.Checked = True
+        Type(f.TB_GAxialEffort, "300")
+        f.CB_GzzDisLoad.Checked = True
+        Type(f.TB_GzzDisLoad, "8")
+        Calculate(f)
+        Dim views As New List(Of String)
+        For i = 0 To 2
+            f.CB_Deformee.SelectedIndex = i
+            Using bmp As New Bitmap(f.PB_DefPla.Width, f.PB_DefPla.Height)
+                f.PB_DefPla.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                Dim colours As New HashSet(Of Integer)
+                Dim inked = 0
+                For x = 0 To bmp.Width - 1 Step 2
+                    For y = 0 To bmp.Height - 1 Step 2
+                        Dim p = bmp.GetPixel(x, y)
+                        If p.ToArgb <> bmp.GetPixel(0, 0).ToArgb Then inked += 1 : colours.Add(p.ToArgb)
+                    Next
+                Next
+                Assert.True(inked > 50, "view " & i & ": " & inked)
+                views.Add(inked & "/" & colours.Count)
+            End Using
         Next
-        Assert.NotEqual(circular, rectangular)
+        Assert.Equal(3, views.Distinct.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CalculationParametersReachTheSolverInputAndSwitchTheMethod()
+        Dim f = OpenMain()
+        f.RB_RHS.Checked = True
+        Type(f.TB_GAxialEffort, "100")
+        WithAnswers(Sub() f.CalculationParametersToolStripMenuItem.PerformClick(),
+                    Sub(d)
+                        Dim p = DirectCast(d, frm_Calculation_Parameters)
+                        Assert.Equal("10", p.TB_RHS_nbwpW.Text)
+                        Assert.True(p.RB_SBM.Checked)
+                        p.TB_RHS_hwtol.Text = "0,025"
+                        p.TB_RHS_nbwpW.Text = "12"
+                        p.RB_DBM.Checked = True
+                        p.Close()
+                    End Sub)
+        Assert.True(Parametres_calcul.DefBMethod)
+        Assert.False(Parametres_calcul.StrBMethod)
+        Calculate(f)
+        Dim input = IO.File.ReadAllLines(Path_WorkRep & "/RHS_Critical_Local_Buckling/Input.txt")
+        Assert.Equal("1 0.025", input(4))
+        Assert.Equal("12", input(0).Split(" "c)(3))
         f.Close()
     End Sub
 

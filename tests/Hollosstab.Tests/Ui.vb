@@ -7,6 +7,10 @@
 Module Ui
 
     Function OpenMain(Optional french As Boolean = False) As Form1
+        ' Each test starts as a new run of the program would.
+        Chachargement = New Cla_Chargement
+        Parametres_calcul = New Cla_ParamCalcul
+        Nom_fichier = Nothing
         Dim page As New frm_PageDemarrage
         page.Show()
         If french Then page.FrenchTSM.PerformClick()
