@@ -300,7 +300,11 @@ Partial Public Class Form1
 
                 ' Indicateur_open is 1 only while the saved profile is being selected, so
                 ' selection code can tell a file load from a user click.
-                LB_Profile.SelectedItem = Data("SECTION") 'selectionne le profil courant
+                If Data("SECTION") = "Customed profile" Then
+                    LB_Profile.SelectedIndex = 0
+                Else
+                    LB_Profile.SelectedItem = Data("SECTION") 'selectionne le profil courant
+                End If
                 Indicateur_open = 0
 
                 TB_GammaGsup.Text = Data("GAMMA G SUP")

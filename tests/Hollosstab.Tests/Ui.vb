@@ -50,6 +50,16 @@ Module Ui
         Return Sub(f) Controls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Function
 
+    ''' <summary>
+    ''' Types a file name in a file dialog and clicks its Save or Open button.
+    ''' </summary>
+    Function ChooseFile(path As String) As Action(Of Form)
+        Return Sub(d)
+                   Controls(d).OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
+                   Controls(d).OfType(Of Button).First(Function(b) {"Save", "Open"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+               End Sub
+    End Function
+
     Function Controls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
     End Function
