@@ -97,4 +97,28 @@ Public Class SheetWindowTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub PrintSendsTheChosenPagesThroughPrintDocument()
+        Dim f = Calculated()
+        Dim controller As New BitmapPrintController
+        Dim pages = 0
+        WithAnswers(Sub() f.B_CalcSheet.PerformClick(),
+                    Sub(d)
+                        Dim s = DirectCast(d, frm_CalculationSheet)
+                        pages = MyNote.NombrePages
+                        s.PrintDocument.PrintController = controller
+                        WithAnswers(Sub() s.btn_Print.PerformClick(), Click("OK"))
+                        s.btn_Close.PerformClick()
+                    End Sub)
+        Assert.Equal(pages, controller.Pages.Count)
+        Dim inked = 0
+        For x = 0 To 849 Step 4
+            For y = 0 To 1099 Step 4
+                If controller.Pages(1).GetPixel(x, y).R < 128 Then inked += 1
+            Next
+        Next
+        Assert.True(inked > 100, "inked: " & inked)
+        f.Close()
+    End Sub
+
 End Class
