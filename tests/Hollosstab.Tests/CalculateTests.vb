@@ -107,18 +107,11 @@ Public Class CalculateTests
         Dim views As New List(Of String)
         For i = 0 To 2
             f.CB_Deformee.SelectedIndex = i
-            Using bmp As New Bitmap(f.PB_DefPla.Width, f.PB_DefPla.Height)
-                f.PB_DefPla.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
-                Dim colours As New HashSet(Of Integer)
-                Dim inked = 0
-                For x = 0 To bmp.Width - 1 Step 2
-                    For y = 0 To bmp.Height - 1 Step 2
-                        Dim p = bmp.GetPixel(x, y)
-                        If p.ToArgb <> bmp.GetPixel(0, 0).ToArgb Then inked += 1 : colours.Add(p.ToArgb)
-                    Next
-                Next
-                Assert.True(inked > 50, "view " & i & ": " & inked)
-                views.Add(inked & "/" & colours.Count)
+            Using bmp = Snapshot(f.PB_DefPla)
+                Dim background = bmp.GetPixel(0, 0).ToArgb
+                Dim inked = Pixels(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height), 2).Select(Function(p) p.ToArgb).Where(Function(c) c <> background).ToList
+                Assert.True(inked.Count > 50, "view " & i & ": " & inked.Count)
+                views.Add(inked.Count & "/" & inked.Distinct.Count)
             End Using
         Next
         Assert.Equal(3, views.Distinct.Count)

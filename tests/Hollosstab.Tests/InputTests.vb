@@ -101,15 +101,8 @@ Public Class InputTests
         Type(f.TB_Q2zzMl, "3")
         Type(f.TB_Q2zzMr, "-4")
         Assert.Equal({12.0, 3.0, -4.0}, {Chachargement.Q2zzPointLoad, Chachargement.Q2zzMl, Chachargement.Q2zzMr})
-        Using bmp As New Bitmap(f.PB_Q2zz.Width, f.PB_Q2zz.Height)
-            f.PB_Q2zz.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
-            Dim red = 0
-            For x = 0 To bmp.Width - 1 Step 2
-                For y = 0 To bmp.Height - 1 Step 2
-                    Dim p = bmp.GetPixel(x, y)
-                    If p.R > 200 AndAlso p.G < 80 AndAlso p.B < 80 Then red += 1
-                Next
-            Next
+        Using bmp = Snapshot(f.PB_Q2zz)
+            Dim red = Pixels(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height), 2).Count(Function(p) p.R > 200 AndAlso p.G < 80 AndAlso p.B < 80)
             Assert.True(red > 10, "red pixels: " & red)
         End Using
         f.CB_Q2zzPointLoad.Checked = False

@@ -66,12 +66,8 @@ Public Class SheetEngineTests
             Assert.True(Ink(bmp, 53 * col, figureTop))
             Assert.True(Ink(bmp, 28 * col, figureTop + 20))
             ' Something of the section is drawn inside the frame.
-            Dim inked = 0
-            For y = figureTop + 5 To CInt(figureTop + 20 * lineHeight) - 5 Step 3
-                For x = CInt(30 * col) To CInt(76 * col) Step 3
-                    If bmp.GetPixel(x, y).ToArgb <> Color.White.ToArgb Then inked += 1
-                Next
-            Next
+            Dim frame = Rectangle.FromLTRB(CInt(30 * col), figureTop + 5, CInt(76 * col) + 1, CInt(figureTop + 20 * lineHeight) - 4)
+            Dim inked = Pixels(bmp, frame, 3).Count(Function(p) p.ToArgb <> Color.White.ToArgb)
             Assert.True(inked > 20, "figure pixels: " & inked)
         End Using
         sheet.Dispose()

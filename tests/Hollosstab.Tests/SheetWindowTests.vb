@@ -111,12 +111,7 @@ Public Class SheetWindowTests
                         s.btn_Close.PerformClick()
                     End Sub)
         Assert.Equal(pages, controller.Pages.Count)
-        Dim inked = 0
-        For x = 0 To 849 Step 4
-            For y = 0 To 1099 Step 4
-                If controller.Pages(1).GetPixel(x, y).R < 128 Then inked += 1
-            Next
-        Next
+        Dim inked = Pixels(controller.Pages(1), New Rectangle(0, 0, 850, 1100), 4).Count(Function(p) p.R < 128)
         Assert.True(inked > 100, "inked: " & inked)
         f.Close()
     End Sub

@@ -81,6 +81,21 @@ Module Ui
         Return False
     End Function
 
+    ''' <summary>
+    ''' The pixels of an area, one every stepSize in each direction.
+    ''' </summary>
+    Function Pixels(bmp As Bitmap, area As Rectangle, stepSize As Integer) As IEnumerable(Of Color)
+        Return From x In Enumerable.Range(0, (area.Width - 1) \ stepSize + 1)
+               From y In Enumerable.Range(0, (area.Height - 1) \ stepSize + 1)
+               Select bmp.GetPixel(area.X + x * stepSize, area.Y + y * stepSize)
+    End Function
+
+    Function Snapshot(c As Control) As Bitmap
+        Dim bmp As New Bitmap(c.Width, c.Height)
+        c.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+        Return bmp
+    End Function
+
     Sub Type(box As TextBox, text As String)
         box.Text = text
     End Sub
