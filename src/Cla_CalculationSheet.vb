@@ -140,12 +140,18 @@ Public Class Cla_CalculationSheet
         y += LIGNES_ENTETE * HauteurLigne
 
         Dim gaucheTableau As Single = 0, hauteurRangee As Single = 0, xCellule As Single = 0
+        Dim blancAvant As Boolean = False
         For Each ligne In Pages(indPage)
             Dim mots() As String = ligne.Split(" "c)
+            ' Heights follow the counts of Mod_CalculationSheet, which go by MAXLIGNEPPAG: a title's
+            ' count holds the blank line written before it, an image's holds its 1.5-line caption, and
+            ' a row's is that of InitialiseLigne.
+            If blancAvant AndAlso (ligne.StartsWith("\TI") OrElse ligne.StartsWith("\W0")) Then y -= HauteurLigne
+            blancAvant = ligne = ""
             If ligne.StartsWith("\TABLEAU") Then
                 gaucheTableau = CSng(Val(mots(1)))
             ElseIf ligne.StartsWith("LTAB ") Then
-                hauteurRangee = CSng(mots(2)) * HauteurLigne
+                hauteurRangee = Math.Max(CSng(mots(2)) - 0.2!, 1.2!) * HauteurLigne
                 xCellule = gaucheTableau
                 y += hauteurRangee
             ElseIf ligne.StartsWith("CELL ") OrElse ligne.StartsWith("CELF ") Then
@@ -178,7 +184,7 @@ Public Class Cla_CalculationSheet
                 y += hauteur
             ElseIf ligne.StartsWith("\IMG ") Then
                 Dim largeurImage As Single = CSng(mots(3)) * LargeurColonne
-                Dim hauteurImage As Single = CSng(mots(4)) * HauteurLigne
+                Dim hauteurImage As Single = (CSng(mots(4)) - 1.5!) * HauteurLigne
                 Dim gauche As Single = Colonne(50) - largeurImage / 2
                 DessineFigure(mots(1), g, gauche, y, largeurImage, hauteurImage)
                 If mots(5) = "CADRE" Then g.DrawRectangle(Pens.Black, gauche, y, largeurImage, hauteurImage)

@@ -178,6 +178,7 @@ Partial Public Class Form1
                     Dim NcrZ As Double = Pi ^ 2 * Profile_choisi.E * Iz * 10 ^ -5 / Poupoutre.Longueur ^ 2
                     'Passé arrondis
                     Dim rcrGz As Double = Math.Round(NcrZ / N, 2)
+                    Res.R_crGz(pos, combi) = rcrGz
                     'Maj label et textbox
                     RTB_acGz.SelectedText = dico("AC")
                     RTB_acGz.SelectedText = " R"

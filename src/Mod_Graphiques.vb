@@ -1242,7 +1242,7 @@ Module Mod_Graphiques
                     Dim num_noeud As Integer
 
                     'calcul du quart de périmètre de la fibre
-                    For n = 1 To num_integrales
+                    For k As Integer = 1 To num_integrales
                         theta += dtheta
                         dPT = computeDPT(r1, r2, theta, num_integrales)
                         perimetre += dPT
@@ -1256,7 +1256,7 @@ Module Mod_Graphiques
                     Breaks(i, 0, 1) = 0
 
                     'répartition des noeuds à abscisse curviligne constante
-                    For n = 0 To num_integrales - 1
+                    For k As Integer = 0 To num_integrales - 1
                         theta += dtheta
                         rapport = Parametres_calcul.EHS_Pl_numbofwalls / 4 * cumul / perimetre
                         If rapport >= num_noeud And num_noeud < Parametres_calcul.EHS_Pl_numbofwalls / 4 Then

@@ -242,8 +242,11 @@ Public Class frm_CalculationSheet
         Static htPage As Single
         Static nbPages As Integer
         nbPages = MyNote.NombrePages
-        lgPage = e.PageBounds.Width
-        htPage = e.PageBounds.Height
+        ' Drawn in points, so that texts, lines and images share one unit on every printer;
+        ' PageBounds is in hundredths of an inch.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        lgPage = e.PageBounds.Width * 0.72!
+        htPage = e.PageBounds.Height * 0.72!
         ' Layout is set up only once per job, on the first printed page.
         If IsFirstPage Then MyNote.InitialisationAffichage(e.Graphics, lgPage)
         MyNote.DrawPage(indPageEncours, False, e.Graphics, myBrush, True, IsFirstPage, lgPage, htPage, 0D)

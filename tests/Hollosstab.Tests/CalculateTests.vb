@@ -119,6 +119,27 @@ Public Class CalculateTests
     End Sub
 
     <Fact>
+    Public Sub ElasticStressesOfAnEllipticalTubeShowTensionAndCompression()
+        Dim f = OpenMain()
+        f.RB_EHS.Checked = True
+        f.LB_Profile.SelectedIndex = 30
+        Type(f.TB_GAxialEffort, "50")
+        f.CB_GyyDisLoad.Checked = True
+        Type(f.TB_GyyDisLoad, "10")
+        f.CB_GzzPointLoad.Checked = True
+        Type(f.TB_GzzPointLoad, "10")
+        Calculate(f)
+        f.CB_Deformee.SelectedIndex = 1
+        Using bmp = Snapshot(f.PB_DefPla)
+            Dim colours = Pixels(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height), 2).ToList
+            Assert.Contains(colours, Function(c) c.R = 255 AndAlso c.G = c.B AndAlso c.G < 230)
+            Assert.Contains(colours, Function(c) c.B = 255 AndAlso c.R = c.G AndAlso c.R < 230)
+        End Using
+        Assert.True(Res.sigma_el_min < 0 AndAlso Res.sigma_el_max > 0, Res.sigma_el_min & " / " & Res.sigma_el_max)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub CalculationParametersReachTheSolverInputAndSwitchTheMethod()
         Dim f = OpenMain()
         f.RB_RHS.Checked = True

@@ -61,12 +61,13 @@ Public Class SheetEngineTests
             ' The grey cell's background, and the left border of the table at column 25.
             Assert.Equal(Color.LightGray.ToArgb, bmp.GetPixel(CInt(30 * col), tableTop + 5).ToArgb)
             Assert.True(Ink(bmp, 28 * col, tableTop + 1))
-            ' The figure's frame, 50 columns wide and centred, below the 3-line row.
-            Dim figureTop = CInt(8 * lineHeight)
+            ' The figure's frame, 50 columns wide and centred, below the 3-line row, drawn 2.8 lines
+            ' high as InitialiseLigne counts it.
+            Dim figureTop = CInt(7.8 * lineHeight)
             Assert.True(Ink(bmp, 53 * col, figureTop))
             Assert.True(Ink(bmp, 28 * col, figureTop + 20))
             ' Something of the section is drawn inside the frame.
-            Dim frame = Rectangle.FromLTRB(CInt(30 * col), figureTop + 5, CInt(76 * col) + 1, CInt(figureTop + 20 * lineHeight) - 4)
+            Dim frame = Rectangle.FromLTRB(CInt(30 * col), figureTop + 5, CInt(76 * col) + 1, CInt(figureTop + 18.5 * lineHeight) - 4)
             Dim inked = Pixels(bmp, frame, 3).Count(Function(p) p.ToArgb <> Color.White.ToArgb)
             Assert.True(inked > 20, "figure pixels: " & inked)
         End Using

@@ -1,20 +1,4 @@
-Imports System.Drawing.Printing
-
 Public Class SheetWindowTests
-
-    ''' <summary>
-    ''' Prints each page on a bitmap instead of a printer.
-    ''' </summary>
-    Private Class BitmapPrintController
-        Inherits PrintController
-        Public Pages As New List(Of Bitmap)
-        Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
-            Pages.Add(New Bitmap(850, 1100))
-            Dim g = Graphics.FromImage(Pages.Last)
-            g.Clear(Color.White)
-            Return g
-        End Function
-    End Class
 
     Private Shared Function SheetLines() As List(Of String)
         Dim pages = DirectCast(GetType(Cla_CalculationSheet).GetField("Pages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(MyNote), List(Of List(Of String)))
@@ -28,6 +12,8 @@ Public Class SheetWindowTests
         Type(f.TB_GAxialEffort, "250")
         f.CB_GyyDisLoad.Checked = True
         Type(f.TB_GyyDisLoad, "6")
+        f.CB_GzzPointLoad.Checked = True
+        Type(f.TB_GzzPointLoad, "5")
         Calculate(f)
         Return f
     End Function
@@ -35,7 +21,7 @@ Public Class SheetWindowTests
     <Fact>
     Public Sub TheSheetShowsTheProgramsParametersForcesAndResultsAndPagesThrough()
         Dim f = Calculated()
-        Dim ap = f.TB_ap.Text
+        Dim ap = f.TB_ap.Text, acGz = f.TB_acGz.Text
         Dim lines As List(Of String) = Nothing, pages = 0
         Dim status As New List(Of String)
         WithAnswers(Sub() f.B_CalcSheet.PerformClick(),
@@ -63,6 +49,7 @@ Public Class SheetWindowTests
         Assert.Contains(lines, Function(l) l.Contains(f.LB_Profile.SelectedItem.ToString))
         Assert.Contains(lines, Function(l) l.StartsWith("\TW2- Combination : " & (Res.comb_def + 1)))
         Assert.Contains(lines, Function(l) l.StartsWith("\TW2Plastic load factor") AndAlso l.EndsWith(ap))
+        Assert.Contains(lines, Function(l) l.StartsWith("\TW2Critical load factor : R\-cr,G,z") AndAlso l.EndsWith("\T40" & acGz))
         Assert.Contains(lines, Function(l) l = "CELL 7 15 0 :" & Math.Round(Res.efforts(3, Res.comb_def, 0), 1))
         For Each figure In {"SECTION", "DEFMOD", "DEFPLA", "DEFELA"}
             Assert.Contains(lines, Function(l) l.StartsWith("\IMG " & figure & " "))
@@ -73,7 +60,7 @@ Public Class SheetWindowTests
     <Fact>
     Public Sub SummaryJumpsToTheChosenTitleAndOptionsRebuildTheSheet()
         Dim f = Calculated()
-        Dim entries As New List(Of String), jump As String = Nothing, synthesis = 0, detailed = 0, printed As BitmapPrintController = Nothing
+        Dim entries As New List(Of String), jump As String = Nothing, synthesis = 0, detailed = 0
         WithAnswers(Sub() f.B_CalcSheet.PerformClick(),
                     Sub(d)
                         Dim s = DirectCast(d, frm_CalculationSheet)
@@ -97,23 +84,54 @@ Public Class SheetWindowTests
         f.Close()
     End Sub
 
+    ''' <summary>
+    ''' The folder where the CUPS queue "PDF" writes what it prints (.ci/run sets it).
+    ''' </summary>
+    Const PdfFolder As String = "/var/spool/cups-pdf/HLS"
+
     <Fact>
-    Public Sub PrintSendsTheChosenPagesThroughPrintDocument()
+    Public Sub PrintPutsThePagesOnThePrinterAsOnTheScreen()
         Dim f = Calculated()
-        Dim controller As New BitmapPrintController
+        If IO.Directory.Exists(PdfFolder) Then Array.ForEach(IO.Directory.GetFiles(PdfFolder), AddressOf IO.File.Delete)
         Dim pages = 0
         WithAnswers(Sub() f.B_CalcSheet.PerformClick(),
                     Sub(d)
                         Dim s = DirectCast(d, frm_CalculationSheet)
                         pages = MyNote.NombrePages
-                        s.PrintDocument.PrintController = controller
                         WithAnswers(Sub() s.btn_Print.PerformClick(), Click("OK"))
                         s.btn_Close.PerformClick()
                     End Sub)
-        Assert.Equal(pages, controller.Pages.Count)
-        Dim inked = Pixels(controller.Pages(1), New Rectangle(0, 0, 850, 1100), 4).Count(Function(p) p.R < 128)
-        Assert.True(inked > 100, "inked: " & inked)
         f.Close()
+        ' pdftotext -bbox: each page's size, then each word's box, in points.
+        Dim bbox As String = ""
+        Dim waited = Stopwatch.StartNew
+        Do While Not bbox.Contains("</doc>") AndAlso waited.Elapsed.TotalSeconds < 60
+            Threading.Thread.Sleep(500)
+            Dim pdf = If(IO.Directory.Exists(PdfFolder), IO.Directory.GetFiles(PdfFolder, "*.pdf").FirstOrDefault, Nothing)
+            If pdf IsNot Nothing Then
+                Using p = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    bbox = p.StandardOutput.ReadToEnd
+                End Using
+            End If
+        Loop
+        Dim printed = Text.RegularExpressions.Regex.Split(bbox, "<page ").Skip(1).Select(
+            Function(page) New With {
+                .Width = CDbl(Text.RegularExpressions.Regex.Match(page, "width=""([\d.]+)""").Groups(1).Value),
+                .Height = CDbl(Text.RegularExpressions.Regex.Match(page, "height=""([\d.]+)""").Groups(1).Value),
+                .Words = Text.RegularExpressions.Regex.Matches(page, "<word xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">([^<]*)<").Cast(Of Text.RegularExpressions.Match).Select(
+                    Function(m) New With {.Left = CDbl(m.Groups(1).Value), .Top = CDbl(m.Groups(2).Value), .Right = CDbl(m.Groups(3).Value), .Bottom = CDbl(m.Groups(4).Value), .Text = m.Groups(5).Value}).ToList}).ToList
+        Assert.Equal(pages, printed.Count)
+        ' Every word lies on its page, and above the "page n / N" footer.
+        For Each page In printed
+            Dim footer = page.Words.Last(Function(w) w.Text = "page")
+            Assert.All(page.Words, Sub(w) Assert.True(w.Left >= 0 AndAlso w.Right <= page.Width AndAlso w.Top >= 0 AndAlso (w.Bottom <= footer.Top OrElse Math.Abs(w.Top - footer.Top) < 1), w.Text & " at " & w.Left & ", " & w.Top))
+        Next
+        Dim title = printed(0).Words.SkipWhile(Function(w) w.Text <> "CALCULATION").Take(2).ToList
+        Assert.Equal(printed(0).Width / 2, (title(0).Left + title(1).Right) / 2, 0)
+        Dim words = printed.SelectMany(Function(p) p.Words).Select(Function(w) w.Text).ToList
+        Dim forces = words.IndexOf("forces"), table = words.IndexOf("Table", forces)
+        Assert.Equal({"Design", "forces"}, words.Skip(forces - 1).Take(2))
+        Assert.Equal({"Table", "2"}, words.Skip(table).Take(2))
     End Sub
 
 End Class
