@@ -6,18 +6,10 @@ Public Class CalculateTests
         Return v
     End Function
 
-    Private Shared Sub LoadBothAxes(f As Form1)
-        Type(f.TB_GAxialEffort, "200")
-        f.CB_GyyDisLoad.Checked = True
-        Type(f.TB_GyyDisLoad, "4")
-        f.CB_GzzPointLoad.Checked = True
-        Type(f.TB_GzzPointLoad, "6")
-    End Sub
-
     <Fact>
     Public Sub CalculateShowsTheLoadFactorsAndChecksForEachFamily()
         Dim f = OpenMain()
-        LoadBothAxes(f)
+        LoadBothAxes(f, "200", "4", "6")
         Dim plastic As New List(Of Double)
         For Each family In {f.RB_CHS, f.RB_EHS, f.RB_SHS, f.RB_RHS}
             family.Checked = True
@@ -123,11 +115,7 @@ Public Class CalculateTests
         Dim f = OpenMain()
         f.RB_EHS.Checked = True
         f.LB_Profile.SelectedIndex = 30
-        Type(f.TB_GAxialEffort, "50")
-        f.CB_GyyDisLoad.Checked = True
-        Type(f.TB_GyyDisLoad, "10")
-        f.CB_GzzPointLoad.Checked = True
-        Type(f.TB_GzzPointLoad, "10")
+        LoadBothAxes(f, "50", "10", "10")
         Calculate(f)
         f.CB_Deformee.SelectedIndex = 1
         Using bmp = Snapshot(f.PB_DefPla)

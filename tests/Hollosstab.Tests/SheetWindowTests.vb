@@ -9,11 +9,7 @@ Public Class SheetWindowTests
         Dim f = OpenMain()
         f.RB_SHS.Checked = True
         f.LB_Profile.SelectedIndex = 50
-        Type(f.TB_GAxialEffort, "250")
-        f.CB_GyyDisLoad.Checked = True
-        Type(f.TB_GyyDisLoad, "6")
-        f.CB_GzzPointLoad.Checked = True
-        Type(f.TB_GzzPointLoad, "5")
+        LoadBothAxes(f, "250", "6", "5")
         Calculate(f)
         Return f
     End Function

@@ -96,6 +96,17 @@ Module Ui
         Return bmp
     End Function
 
+    ''' <summary>
+    ''' G: an axial force, a distributed load about y-y and a point load about z-z.
+    ''' </summary>
+    Sub LoadBothAxes(f As Form1, axial As String, yyDistributed As String, zzPoint As String)
+        Type(f.TB_GAxialEffort, axial)
+        f.CB_GyyDisLoad.Checked = True
+        Type(f.TB_GyyDisLoad, yyDistributed)
+        f.CB_GzzPointLoad.Checked = True
+        Type(f.TB_GzzPointLoad, zzPoint)
+    End Sub
+
     Sub Type(box As TextBox, text As String)
         box.Text = text
     End Sub
