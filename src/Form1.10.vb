@@ -60,16 +60,16 @@ Partial Public Class Form1
         Dim Mx As Double
         Dim Mfond As Double
 
-        ' Mx takes the larger end-moment magnitude of sections 0 and 10, and Mfond the smaller.
-        ' Math.Sign(x) * x equals |x|, so both end up non-negative.
+        ' Mx takes the end moment of sections 0 and 10 with the larger magnitude, and Mfond the
+        ' other, both with their signs, so Mfond / Mx is negative in double curvature.
         Mx = Math.Max(Math.Abs(Res.efforts(0, num_comb, 1)), Math.Abs(Res.efforts(10, num_comb, 1)))
         Mfond = Math.Min(Math.Abs(Res.efforts(0, num_comb, 1)), Math.Abs(Res.efforts(10, num_comb, 1)))
         If Math.Abs(Res.efforts(0, num_comb, 1)) = Mx Then
-            Mx = Math.Sign(Res.efforts(0, num_comb, 1)) * Res.efforts(0, num_comb, 1)
-            Mfond = Math.Sign(Res.efforts(10, num_comb, 1)) * Res.efforts(10, num_comb, 1)
+            Mx = Res.efforts(0, num_comb, 1)
+            Mfond = Res.efforts(10, num_comb, 1)
         Else
-            Mx = Math.Sign(Res.efforts(10, num_comb, 1)) * Res.efforts(10, num_comb, 1)
-            Mfond = Math.Sign(Res.efforts(0, num_comb, 1)) * Res.efforts(0, num_comb, 1)
+            Mx = Res.efforts(10, num_comb, 1)
+            Mfond = Res.efforts(0, num_comb, 1)
         End If
 
         Dim fd As Double
@@ -77,11 +77,11 @@ Partial Public Class Form1
         Dim K1fond As Double
 
         ' This is computed before the Mx = 0 check. Double division by zero yields NaN or Infinity
-        ' rather than an exception, and the Mx = 0 branch sets Bm without reading this value.
+        ' rather than an exception, and with Mx = 0 Bm is set without reading this value: 0, or
+        ' from phi = Mx / fd = 0.
         K1fond = Mfond / Mx
-        ' With no end moment, Bm and therefore Myd are 0. This removes y-y bending from the stress
-        ' check and from the solver input.
-        If Mx = 0 Then
+        ' With no moment at the ends nor at midspan there is no y-y bending: Bm and Myd are 0.
+        If Mx = 0 And Res.efforts(5, num_comb, 1) = 0 Then
             Bm = 0
         Else
             If EM Then
@@ -92,7 +92,7 @@ Partial Public Class Form1
                 fd = Res.efforts(5, num_comb, 1)
 
                 ' When |fd| < |Mx|, phi = fd / Mx stays inside (-1, 1). Otherwise phi = Mx / fd,
-                ' and fd cannot be zero there because Mx is not zero.
+                ' and fd cannot be zero there because Mx and fd are not both zero.
                 If Math.Abs(fd) < Math.Abs(Mx) Then
                     phi = fd / Mx
                     If phi >= 0 Then
@@ -148,11 +148,11 @@ Partial Public Class Form1
         Mx_g = Math.Max(Math.Abs(Res.efforts(0, num_comb, 2)), Math.Abs(Res.efforts(10, num_comb, 2)))
         Mfond_g = Math.Min(Math.Abs(Res.efforts(0, num_comb, 2)), Math.Abs(Res.efforts(10, num_comb, 2)))
         If Math.Abs(Res.efforts(0, num_comb, 2)) = Mx_g Then
-            Mx_g = Math.Sign(Res.efforts(0, num_comb, 2)) * Res.efforts(0, num_comb, 2)
-            Mfond_g = Math.Sign(Res.efforts(10, num_comb, 2)) * Res.efforts(10, num_comb, 2)
+            Mx_g = Res.efforts(0, num_comb, 2)
+            Mfond_g = Res.efforts(10, num_comb, 2)
         Else
-            Mx_g = Math.Sign(Res.efforts(10, num_comb, 2)) * Res.efforts(10, num_comb, 2)
-            Mfond_g = Math.Sign(Res.efforts(0, num_comb, 2)) * Res.efforts(0, num_comb, 2)
+            Mx_g = Res.efforts(10, num_comb, 2)
+            Mfond_g = Res.efforts(0, num_comb, 2)
         End If
 
         Dim fd_g As Double
@@ -160,7 +160,7 @@ Partial Public Class Form1
         Dim K1fond_g As Double
 
         K1fond_g = Mfond_g / Mx_g
-        If Mx_g = 0 Then
+        If Mx_g = 0 And Res.efforts(5, num_comb, 2) = 0 Then
             Bm_g = 0
         Else
             If EM_g Then
@@ -395,10 +395,9 @@ Partial Public Class Form1
         Dim e_0_over_t As Double
 
 
-        ' A critical factor of -1 ("inf" from the solver) makes the base negative, so the power
-        ' gives NaN. The comparison with Lambda_0 is then False and the else branch runs. Example:
-        ' Pl_Load = 1.2 and E_Critical = 4.8 give 0.5.
-        Lambda_Barre = (Pl_Load / E_Critical) ^ 0.5
+        ' A critical factor of -1 ("inf" from the solver) means no local buckling: slenderness 0.
+        ' Example: Pl_Load = 1.2 and E_Critical = 4.8 give 0.5.
+        Lambda_Barre = If(E_Critical = -1, 0, (Pl_Load / E_Critical) ^ 0.5)
 
         Slenderness = (RapportN / Npl - Myd / My_el - Mzd / Mz_el) / (RapportN / Npl + Myd / My_el + Mzd / Mz_el)
 
@@ -466,9 +465,9 @@ Partial Public Class Form1
                 Exponent = 2.5 + ((1 + Slenderness) / 2) ^ 2
 
 
-                ' Takes the smallest of the amplified yield strain, 15, and e_0_over_t * rho_m /
-                ' epsilon_u.
-                Lambda_Def = Math.Min(epsilon_u * (Lambda_0 / Lambda_Barre) ^ Exponent, Math.Min(15, e_0_over_t * rho_m / epsilon_u))
+                ' Takes the smallest of the amplified yield strain, 15 yield strains, and e_0_over_t *
+                ' rho_m.
+                Lambda_Def = Math.Min(epsilon_u * (Lambda_0 / Lambda_Barre) ^ Exponent, epsilon_u * Math.Min(15, e_0_over_t * rho_m / epsilon_u))
 
 
                 If Profile_choisi.Norme = 10219 Then

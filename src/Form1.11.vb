@@ -305,6 +305,7 @@ Partial Public Class Form1
         ' ShowDialog(Me) makes this form the owner and blocks until the parameters dialog closes.
         Dim fm As New frm_Calculation_Parameters
         fm.ShowDialog(Me)
+        fm.Dispose()
     End Sub
 
 #End Region
@@ -342,8 +343,7 @@ Partial Public Class Form1
         ' Item throws KeyNotFoundException if the dictionary for Langue has no "DOMVAL" entry.
         RTB_DomVal.SelectedText = language.Item("DOMVAL") & vbNewLine
 
-        ' Only a negative length is rejected here; a length of zero passes this check.
-        If Poupoutre.Longueur < 0 Then
+        If Poupoutre.Longueur <= 0 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "L > 0" & vbNewLine

@@ -361,12 +361,16 @@ Partial Public Class Form1
 		RTB_LoadsFac.SelectionFont = f4p
 		RTB_LoadsFac.SelectionCharOffset = -3
 		RTB_LoadsFac.SelectedText = "G,Sup" + vbNewLine
+		RTB_LoadsFac.SelectionFont = RTB_LoadsFac.Font
+		RTB_LoadsFac.SelectionCharOffset = 0
 		RTB_LoadsFac.SelectedText = dic("PARFACPERLOADS")
 		RTB_LoadsFac.SelectionFont = f4s
 		RTB_LoadsFac.SelectedText = " g"
 		RTB_LoadsFac.SelectionFont = f4p
 		RTB_LoadsFac.SelectionCharOffset = -3
 		RTB_LoadsFac.SelectedText = "G,Inf" + vbNewLine
+		RTB_LoadsFac.SelectionFont = RTB_LoadsFac.Font
+		RTB_LoadsFac.SelectionCharOffset = 0
 		RTB_LoadsFac.SelectedText = dic("PARFACVARLOADS")
 		RTB_LoadsFac.SelectionFont = f4s
 		RTB_LoadsFac.SelectedText = " g"
@@ -381,6 +385,8 @@ Partial Public Class Form1
 		RTB_CombFac.SelectionFont = f4p
 		RTB_CombFac.SelectionCharOffset = -3
 		RTB_CombFac.SelectedText = "0,1" + vbNewLine
+		RTB_CombFac.SelectionFont = RTB_CombFac.Font
+		RTB_CombFac.SelectionCharOffset = 0
 		RTB_CombFac.SelectedText = dic("PARFACCOMBQ2")
 		RTB_CombFac.SelectionFont = f4s
 		RTB_CombFac.SelectedText = " y"
@@ -395,6 +401,8 @@ Partial Public Class Form1
 		RTB_ResFac.SelectionFont = f4p
 		RTB_ResFac.SelectionCharOffset = -3
 		RTB_ResFac.SelectedText = "M0" + vbNewLine
+		RTB_ResFac.SelectionFont = RTB_ResFac.Font
+		RTB_ResFac.SelectionCharOffset = 0
 		RTB_ResFac.SelectedText = dic("PARFACMEMRES")
 		RTB_ResFac.SelectionFont = f4s
 		RTB_ResFac.SelectedText = " g"
@@ -511,7 +519,7 @@ Partial Public Class Form1
 		' Refilling the list resets the chosen mode to the first one on every language change.
 		CB_Deformee.SelectedIndex() = 0
 
-		RTB_Noverif.SelectedText = String.Empty
+		RTB_Noverif.Text = String.Empty
 		RTB_Noverif.SelectedText = dic("NOVERIF")
 
 

@@ -99,21 +99,20 @@ Partial Public Class Form1
                         End If
                     End While
                 End Using
+                ' As in the CHS branch, a filtered SHS list with fewer than 138 rows, or a missing
+                ' file, ends in the Catch with the rows added so far. Rows 1 to 137 form the first
+                ' catalogue and row 138 is skipped.
+                If RB_EN10219.Checked Then
+                    For I As Integer = 1 To 137
+                        ReturnList.Add(TempList(I))
+                    Next
+                Else
+                    For I As Integer = 139 To TempList.Count - 1
+                        ReturnList.Add(TempList(I))
+                    Next
+                End If
             Catch ex As Exception
             End Try
-            ' Unlike the CHS branch, this selection sits outside the Try. A filtered SHS list with
-            ' fewer than 138 rows therefore throws to the caller, and that includes a missing
-            ' file, which leaves the list empty. Rows 1 to 137 form the first catalogue and row
-            ' 138 is skipped.
-            If RB_EN10219.Checked Then
-                For I As Integer = 1 To 137
-                    ReturnList.Add(TempList(I))
-                Next
-            Else
-                For I As Integer = 139 To TempList.Count - 1
-                    ReturnList.Add(TempList(I))
-                Next
-            End If
         ElseIf RB_RHS.Checked Then
             Try
                 Using mySr2 As New IO.StreamReader(Path_WorkRep & "\Bdd_RHS.csv", System.Text.Encoding.Default)
@@ -131,20 +130,19 @@ Partial Public Class Form1
                         End If
                     End While
                 End Using
+                ' Same layout as SHS: rows 1 to 166, then row 167 skipped and rows 168 onwards for
+                ' the other catalogue. A short list also ends in the Catch.
+                If RB_EN10219.Checked Then
+                    For I As Integer = 1 To 166
+                        ReturnList.Add(TempList(I))
+                    Next
+                Else
+                    For I As Integer = 168 To TempList.Count - 1
+                        ReturnList.Add(TempList(I))
+                    Next
+                End If
             Catch ex As Exception
             End Try
-            ' Same layout as SHS: rows 1 to 166, then row 167 skipped and rows 168 onwards for the
-            ' other catalogue. This block is also outside the Try, so a short list throws to the
-            ' caller.
-            If RB_EN10219.Checked Then
-                For I As Integer = 1 To 166
-                    ReturnList.Add(TempList(I))
-                Next
-            Else
-                For I As Integer = 168 To TempList.Count - 1
-                    ReturnList.Add(TempList(I))
-                Next
-            End If
         End If
 
         'ReturnList ->> liste avec tous les prof d'un catalogue
@@ -169,6 +167,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub LB_Profile_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LB_Profile.SelectedIndexChanged
+        ' Clearing the list for a reload leaves no item selected: nothing to apply.
+        If LB_Profile.SelectedIndex = -1 Then Exit Sub
         'Application des profils perso
         If LB_Profile.SelectedIndex = 0 Then
             ' The creator dialog opens only while Indicateur_open is 0. Otherwise, selecting item

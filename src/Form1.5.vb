@@ -196,7 +196,7 @@ Partial Public Class Form1
                 End Using
                 MessageBox.Show(Dictio("DOCSAVED"))
             End If
-        Catch Ex As IO.IOException
+        Catch Ex As Exception
 
             MessageBox.Show("Erreur : " + Ex.Message)
 
@@ -315,6 +315,12 @@ Partial Public Class Form1
                 TB_GammaM0.Text = Data("GAMMA M0")
                 TB_GammaM1.Text = Data("GAMMA M1")
                 TB_GAxialEffort.Text = Data("G AXIAL EFFORT")
+
+                ' Only the non-zero loads below are ticked, so every load of the current study goes
+                ' first; unticking also sets its value to 0.
+                For Each CB In {CB_GyyDisLoad, CB_GyyPointLoad, CB_GyyEndMoments, CB_GzzDisLoad, CB_GzzPointLoad, CB_GzzEndMoments, CB_Q1yyDisLoad, CB_Q1yyPointLoad, CB_Q1yyEndMoments, CB_Q1zzDisLoad, CB_Q1zzPointLoad, CB_Q1zzEndMoments, CB_Q2yyDisLoad, CB_Q2yyPointLoad, CB_Q2yyEndMoments, CB_Q2zzDisLoad, CB_Q2zzPointLoad, CB_Q2zzEndMoments}
+                    CB.Checked = False
+                Next
 
                 'Cases à cocher au click
                 If IsNumeric(Data("GYY DIS LOAD")) Then
@@ -540,10 +546,9 @@ Partial Public Class Form1
 
             End If
 
-        Catch Ex As IO.IOException
+        Catch Ex As Exception
 
-            ' Only IOException is caught. Other exceptions from the writer propagate out of this
-            ' handler.
+            ' Any failure to write, such as a file or folder the user may not write to, is shown.
             MessageBox.Show("Erreur : " + Ex.Message)
 
         End Try

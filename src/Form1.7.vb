@@ -111,6 +111,7 @@ Partial Public Class Form1
 
                                 Dialog1.ShowDialog()
 
+                                CloseProgressbar()
                                 Exit Sub
 
                             Else
@@ -274,6 +275,7 @@ Partial Public Class Form1
 
                                 Dialog1.ShowDialog()
 
+                                CloseProgressbar()
                                 Exit Sub
 
                             Else
@@ -337,9 +339,9 @@ Partial Public Class Form1
                         res_lines(0) = sr1.ReadLine
                         res_lines(1) = sr2.ReadLine
                         ' The ratio is sqrt(alpha_pla / alpha_crit), e.g. 4 / 16 gives 0.5. An
-                        ' unloaded pair has -1 in both files, so its ratio is 1, and it takes part
-                        ' in the maximum as 1.
-                        res_lines(2) = (Convert.ToDouble(res_lines(1)) / Convert.ToDouble(res_lines(0))) ^ 0.5
+                        ' unloaded pair has -1 in both files and gets -1, so it never wins the
+                        ' maximum.
+                        res_lines(2) = If(Convert.ToDouble(res_lines(0)) = -1, -1, (Convert.ToDouble(res_lines(1)) / Convert.ToDouble(res_lines(0))) ^ 0.5)
                         res_list.Add(res_lines(0) & ";" & res_lines(1) & ";" & res_lines(2))
 
                         ' Both files were written with load case outer and position inner, so line
@@ -496,6 +498,7 @@ Partial Public Class Form1
                                             Dialog1.lignes_erreur.Add(sr.ReadLine)
                                         End While
                                         Dialog1.ShowDialog()
+                                        CloseProgressbar()
                                         Exit Sub
                                     End If
 
@@ -510,6 +513,7 @@ Partial Public Class Form1
                                         ' Unlike the rectangular branch, this failure is shown as
                                         ' a message box and not in the error dialog.
                                         MessageBox.Show("Erreur : " & res2)
+                                        CloseProgressbar()
                                         Exit Sub
 
                                     Else
@@ -670,6 +674,7 @@ Partial Public Class Form1
                                             Dialog1.lignes_erreur.Add(sr.ReadLine)
                                         End While
                                         Dialog1.ShowDialog()
+                                        CloseProgressbar()
                                         Exit Sub
 
                                     End If
@@ -683,6 +688,7 @@ Partial Public Class Form1
 
                                         alpha_plast = -1
                                         MessageBox.Show("Erreur : " & res2)
+                                        CloseProgressbar()
                                         Exit Sub
 
                                     Else
@@ -747,7 +753,7 @@ Partial Public Class Form1
 
                         res_lines(0) = sr1.ReadLine
                         res_lines(1) = sr2.ReadLine
-                        res_lines(2) = (Convert.ToDouble(res_lines(1)) / Convert.ToDouble(res_lines(0))) ^ 0.5
+                        res_lines(2) = If(Convert.ToDouble(res_lines(0)) = -1, -1, (Convert.ToDouble(res_lines(1)) / Convert.ToDouble(res_lines(0))) ^ 0.5)
                         res_list.Add(res_lines(0) & ";" & res_lines(1) & ";" & res_lines(2))
 
                         If comb_curr = 0 Then
@@ -1105,7 +1111,7 @@ Partial Public Class Form1
                             Dim beta As Double, Eps_LR_lim As Double
                             ' The exponent runs from 2.5 at beta_ -1 up to 3.5 at beta_ 1.
                             beta = 2.5 + ((1 + beta_) / 2) ^ 2
-                            Eps_LR_lim = Math.Min(Eps_y * (Res.RHS_lambda0(i, j) / Res.RHS_lambdaL(i, j)) ^ beta, Math.Min(15, beta_u * zeta / Eps_y))
+                            Eps_LR_lim = Math.Min(Eps_y * (Res.RHS_lambda0(i, j) / Res.RHS_lambdaL(i, j)) ^ beta, Eps_y * Math.Min(15, beta_u * zeta / Eps_y))
 
                             If Profile_choisi.Norme = 10219 Then
 

@@ -127,9 +127,9 @@ Partial Public Class Form1
                     If (Not (CB_GyyDisLoad.Checked = True Or CB_Q1yyDisLoad.Checked = True Or CB_Q2yyDisLoad.Checked = True Or CB_GyyPointLoad.Checked = True Or CB_Q1yyPointLoad.Checked = True Or CB_Q2yyPointLoad.Checked = True)) Then
                         ' Ratio of the smaller to the larger end moment, negative when the ends
                         ' bend in opposite senses, e.g. ends 40 and -20 give -0.5 and Cmy_0 = 0.4.
-                        ' If both ends are zero the ratio is 0/0 and Cmy_0 becomes NaN.
+                        ' If both ends are zero the ratio is 0/0 and Cmy_0 stays 1.
                         Dim phi_y As Double = Min(Abs(Res.efforts(0, combi, 1)), Abs(Res.efforts(10, combi, 1))) / Max(Abs(Res.efforts(0, combi, 1)), Abs(Res.efforts(10, combi, 1))) * Sign(Res.efforts(0, combi, 1) * Res.efforts(10, combi, 1))
-                        Cmy_0 = 0.6 + 0.4 * phi_y
+                        If Not Double.IsNaN(phi_y) Then Cmy_0 = 0.6 + 0.4 * phi_y
                     Else
                         Cmy_0 = 1
                     End If
@@ -203,7 +203,7 @@ Partial Public Class Form1
                     If (CB_GzzEndMoments.Checked = True Or CB_Q1zzEndMoments.Checked = True Or CB_Q2zzEndMoments.Checked = True) Then
                         If (Not (CB_GzzDisLoad.Checked = True Or CB_Q1zzDisLoad.Checked = True Or CB_Q2zzDisLoad.Checked = True Or CB_GzzPointLoad.Checked = True Or CB_Q1zzPointLoad.Checked = True Or CB_Q2zzPointLoad.Checked = True)) Then
                             Dim phi_z As Double = Min(Abs(Res.efforts(0, combi, 2)), Abs(Res.efforts(10, combi, 2))) / Max(Abs(Res.efforts(0, combi, 2)), Abs(Res.efforts(10, combi, 2))) * Sign(Res.efforts(0, combi, 2) * Res.efforts(10, combi, 2))
-                            Cmz_0 = 0.6 + 0.4 * phi_z
+                            If Not Double.IsNaN(phi_z) Then Cmz_0 = 0.6 + 0.4 * phi_z
                         Else
                             Cmz_0 = 1
                         End If
@@ -255,18 +255,19 @@ Partial Public Class Form1
                 Dim My1max As Double = Math.Max(Math.Abs(Res.efforts(0, combi, 1)), Math.Abs(Res.efforts(10, combi, 1)))
                 Dim My1min As Double = Math.Min(Math.Abs(Res.efforts(0, combi, 1)), Math.Abs(Res.efforts(10, combi, 1)))
                 If Math.Abs(Res.efforts(0, combi, 1)) = My1max Then
-                    My1max = Math.Sign(Res.efforts(0, combi, 1)) * Res.efforts(0, combi, 1)
-                    My1min = Math.Sign(Res.efforts(10, combi, 1)) * Res.efforts(10, combi, 1)
+                    My1max = Res.efforts(0, combi, 1)
+                    My1min = Res.efforts(10, combi, 1)
                 Else
-                    My1max = Math.Sign(Res.efforts(10, combi, 1)) * Res.efforts(10, combi, 1)
-                    My1min = Math.Sign(Res.efforts(0, combi, 1)) * Res.efforts(0, combi, 1)
+                    My1max = Res.efforts(10, combi, 1)
+                    My1min = Res.efforts(0, combi, 1)
                 End If
                 ' When both end moments are zero this divides 0 by 0 and gives NaN, which does no
-                ' harm only because the check below then forces kG to 0 and KappaG is not read.
+                ' harm only because kG is then 0, with no moment at all, or taken from psiG = 0
+                ' below, and KappaG is not read.
                 Dim KappaG As Double = My1min / My1max
                 'Calcul du k selon les 4 cas :
                 Dim kG As Double
-                If My1max = 0 Then 'division par 0
+                If My1max = 0 And Res.efforts(5, combi, 1) = 0 Then 'division par 0
                     kG = 0
                 ElseIf CBextG = True Then 'Gangement avec moment à l'extrémité
                     kG = Math.Max(0.4, 0.6 + 0.4 * KappaG)
@@ -295,7 +296,7 @@ Partial Public Class Form1
                         End If
                     Else 'cas : Moment est une cuvette
                         ' Reaching here means |My2max| >= |My1max|, and the earlier zero check
-                        ' keeps My1max from being 0, so My2max is never 0 in this division.
+                        ' keeps both from being 0, so My2max is never 0 in this division.
                         Dim psiG As Double = My1max / My2max
                         If psiG >= 0 Then 'First case of hump
                             If CBpointG = True Then 'Warning : Renforts
@@ -325,16 +326,16 @@ Partial Public Class Form1
                 Dim Mz1max As Double = Math.Max(Math.Abs(Res.efforts(0, combi, 2)), Math.Abs(Res.efforts(10, combi, 2)))
                 Dim Mz1min As Double = Math.Min(Math.Abs(Res.efforts(0, combi, 2)), Math.Abs(Res.efforts(10, combi, 2)))
                 If Math.Abs(Res.efforts(0, combi, 2)) = Mz1max Then
-                    Mz1max = Math.Sign(Res.efforts(0, combi, 2)) * Res.efforts(0, combi, 2)
-                    Mz1min = Math.Sign(Res.efforts(10, combi, 2)) * Res.efforts(10, combi, 2)
+                    Mz1max = Res.efforts(0, combi, 2)
+                    Mz1min = Res.efforts(10, combi, 2)
                 Else
-                    Mz1max = Math.Sign(Res.efforts(10, combi, 2)) * Res.efforts(10, combi, 2)
-                    Mz1min = Math.Sign(Res.efforts(0, combi, 2)) * Res.efforts(0, combi, 2)
+                    Mz1max = Res.efforts(10, combi, 2)
+                    Mz1min = Res.efforts(0, combi, 2)
                 End If
                 Dim KappaD As Double = Mz1min / Mz1max
                 'Calcul du k selon les 4 cas :
                 Dim kD As Double
-                If Mz1max = 0 Then 'division par 0
+                If Mz1max = 0 And Res.efforts(5, combi, 2) = 0 Then 'division par 0
                     kD = 0
                 ElseIf CBextD = True Then 'Devering avec moment à l'extrémité
                     kD = Math.Max(0.4, 0.6 + 0.4 * KappaD)

@@ -493,10 +493,10 @@ Module Mod_CalculationSheet
     End Sub
     Public Sub AddTitre(Niveau As Integer, Titre As String)
         MyNote.SauteLigne()
-        ' Level 1 counts 2.6 lines, level 2 counts 2.1 and level 3 about 1.93. Niveau must be at
-        ' least 1, because IndTitre is indexed by Niveau - 1.
+        ' Level 1 counts 2.6 lines, level 2 counts 2.1 and level 3 about 1.93, on the new page when
+        ' it does not fit. Niveau must be at least 1, because IndTitre is indexed by Niveau - 1.
+        If nbLignes + 1.6 + CSng(1 / Niveau) > MAXLIGNEPPAG Then SautePage()
         nbLignes += 1.6 + CSng(1 / Niveau)
-        If nbLignes > MAXLIGNEPPAG Then SautePage()
         Dim TxtNumerotation As String = String.Empty
         ' The counter of this level is incremented and every deeper counter up to index 2 is
         ' reset. A level-1 title therefore clears IndTitre(1) and IndTitre(2), so sub-numbering
@@ -509,10 +509,9 @@ Module Mod_CalculationSheet
         MyNote.AddLigneInRapport("\W0" & Niveau & TxtNumerotation & Titre)
     End Sub
     Public Sub AddLigneNDC(Ligne As String)
-        ' The counter is incremented before the test, so a line that would be the 53rd starts a
-        ' new page.
+        ' A line that would be the 53rd starts a new page, where it is the first one counted.
+        If nbLignes + 1 > MAXLIGNEPPAG Then SautePage()
         nbLignes += 1
-        If nbLignes > MAXLIGNEPPAG Then SautePage()
         MyNote.AddLigneInRapport(Ligne)
     End Sub
 

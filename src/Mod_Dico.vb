@@ -6,8 +6,7 @@ Imports System.Text
 Module Mod_Dico
 
     ''' <summary>
-    ''' A missing or unreadable file gives an empty dictionary; a repeated key stops loading and
-    ''' keeps only keys added before it.
+    ''' A missing or unreadable file gives an empty dictionary; a repeated key keeps its last value.
     ''' </summary>
     Public Function Dictionnaire(ByVal LANGAGE As String) As Dictionary(Of String, String)
         'Rôle: Charge le fichier langage dans la variable Dico
@@ -39,8 +38,7 @@ Module Mod_Dico
                 End While
             End Using
             For i As Integer = 0 To tableau.Count - 1
-                ' Add throws on a repeated key, and the outer Catch ends the loop.
-                Dico.Add(tableau.Item(i)(0).Trim, tableau.Item(i)(1).Trim)
+                Dico(tableau.Item(i)(0).Trim) = tableau.Item(i)(1).Trim
             Next
         Catch ex As Exception
         End Try

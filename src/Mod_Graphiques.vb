@@ -481,6 +481,7 @@ Module Mod_Graphiques
         Mygraphics.DrawLine(Pens.Black, (XLEFT + ecart), (YTOP + hauteur - ecart - Larg_flèche), (XLEFT + ecart - haut_flèche), (YTOP + hauteur - ecart - Larg_flèche + 2 * haut_flèche)) 'flèche
         Mygraphics.DrawLine(Pens.Black, (XLEFT + ecart), (YTOP + hauteur - ecart - Larg_flèche), (XLEFT + ecart + haut_flèche), (YTOP + hauteur - ecart - Larg_flèche + 2 * haut_flèche)) 'flèche
         Mygraphics.DrawString("z", Arial, Brushes.Black, (XLEFT + ecart - 2 * haut_flèche), (YTOP + hauteur - ecart - 2 * Larg_flèche - haut_flèche)) 'Taille du texte
+        Arial.Dispose()
 
     End Sub
 
@@ -874,13 +875,13 @@ Module Mod_Graphiques
                         Next
                         Dim angle As Double = sigma_pl(k_w, k_f, 2)
 
-                        ' Blue at or below the compressive limit -(Nuance - 1) * 1000, red only at
-                        ' exactly +(Nuance - 1) * 1000, green otherwise.
+                        ' Blue at or below the compressive limit -(Nuance - 1) * 1000, red at or above
+                        ' the tensile limit +(Nuance - 1) * 1000, green otherwise.
                         If sigma_pl_max <= -(Profile_choisi.Nuance - 1) * 1000 Then
                             ' dy is passed as the element thickness and dx as its length along the
                             ' wall.
                             Trace_arc(X_pl, Y_pl, angle, dy, dx, Brushes.Blue, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
-                        ElseIf sigma_pl_max = (Profile_choisi.Nuance - 1) * 1000 Then
+                        ElseIf sigma_pl_max >= (Profile_choisi.Nuance - 1) * 1000 Then
                             Trace_arc(X_pl, Y_pl, angle, dy, dx, Brushes.Red, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                         Else
                             Trace_arc(X_pl, Y_pl, angle, dy, dx, Brushes.Green, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
@@ -896,6 +897,7 @@ Module Mod_Graphiques
             ' elements.
             Dim rayon_moy As Double = (Profile_choisi.Section.Rayon_out + Profile_choisi.Section.Rayon_int) / 2
 
+            Environment.CurrentDirectory = Path_WorkRep & "\" & "RHS_Plastic_Load_Parameter"
             Using sw As New System.IO.StreamWriter("Input.txt", False, System.Text.Encoding.Default)
                 ' Outer height, width, thickness and mean radius, divided by 1000, with decimal
                 ' points.
@@ -972,8 +974,8 @@ Module Mod_Graphiques
                         ElseIf Math.Abs(Y_pl) >= h / 2 - t Then
                             ' Flange element: the straight width b - 2 * rayon_moy along the wall,
                             ' and t across.
-                            Dim x_reg_pl As Double = (b - 2 * rayon_moy) / Parametres_calcul.numbfib_WaF
-                            Dim y_reg_pl As Double = t / Parametres_calcul.numbfib_WaW
+                            Dim x_reg_pl As Double = (b - 2 * rayon_moy) / Parametres_calcul.numbfib_FaF
+                            Dim y_reg_pl As Double = t / Parametres_calcul.numbfib_FaW
                             If sigma_pl_max = -Profile_choisi.Nuance * 1000 Then
                                 Trace_rectangle(X_pl, Y_pl, x_reg_pl, y_reg_pl, Brushes.Blue, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                                 'Bleu par convention
@@ -1177,9 +1179,8 @@ Module Mod_Graphiques
 
             Using sw As New System.IO.StreamWriter("InputFile_PLP.txt", False, System.Text.Encoding.Default)
 
-                ' Outer semi-axes h/2 and b/2, divided by 1000. Def_pla writes the mid-wall
-                ' semi-axes to this file instead.
-                sw.WriteLine(Replace(h / 2000, ",", ".") & " " & Replace(b / 2000, ",", ".") & " " & Replace(t / 1000, ",", ".") &
+                ' Mid-wall semi-axes and the thickness, divided by 1000, as Def_pla writes them.
+                sw.WriteLine(Replace((h - t) / 2000, ",", ".") & " " & Replace((b - t) / 2000, ",", ".") & " " & Replace(t / 1000, ",", ".") &
                              " " & Parametres_calcul.EHS_Pl_numbofwalls & " " &
                              Parametres_calcul.EHS_Pl_numboffibers)
                 sw.WriteLine(Parametres_calcul.Young_modulus & " " & CStr(Profile_choisi.Nuance * 1000))
@@ -1394,6 +1395,7 @@ Module Mod_Graphiques
                             Trace_arc(X_el, Y_el, angle, dy_el, dx_el, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
 
                         End If
+                        ColorE.Dispose()
 
                     End If
                 Loop Until ligne Is Nothing
@@ -1551,8 +1553,8 @@ Module Mod_Graphiques
                             End If
 
                         ElseIf Math.Abs(Y_el) >= h / 2 - t Then
-                            Dim x_reg_pl As Double = (b - 2 * rayon_moy) / Parametres_calcul.numbfib_WaF
-                            Dim y_reg_pl As Double = t / Parametres_calcul.numbfib_WaW
+                            Dim x_reg_pl As Double = (b - 2 * rayon_moy) / Parametres_calcul.numbfib_FaF
+                            Dim y_reg_pl As Double = t / Parametres_calcul.numbfib_FaW
 
                             If sigma_el_eff / Max_sigma_el_abs > 0 Then
                                 'la contrainte est positive
@@ -1591,6 +1593,7 @@ Module Mod_Graphiques
                                 Trace_rectangle(X_el, Y_el, x_reg_pl, y_reg_pl, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                             End If
                         End If
+                        ColorE.Dispose()
                     End If
                 Loop Until ligne Is Nothing
             End Using

@@ -177,7 +177,7 @@ Public Class Profile_Creator
             Me.TB_4.Enabled = False
             Me.TB_4.Visible = False
 
-            Me.RTB_4.Visible = False
+            Me.RTB_5.Visible = False
             Me.TB_5.Enabled = False
             Me.TB_5.Visible = False
 
@@ -189,8 +189,9 @@ Public Class Profile_Creator
     End Sub
 
     Private Sub B_Validate_Click(sender As Object, e As EventArgs) Handles B_Validate.Click
-        ' If an assignment throws, the fields set before it keep their new values, and the dialog
-        ' still closes.
+        ' If an assignment throws, the section gets its values back, the error is shown and the
+        ' dialog stays open.
+        Dim Avant As New Cla_Section(Profile_choisi.Section)
         Try
             Profile_choisi.Section.Nom = "Customed profile"
             ' Every shape takes TB_1 as Hauteur, so for a square TB_1 fills both Hauteur and
@@ -220,10 +221,11 @@ Public Class Profile_Creator
             End If
 
         Catch ex As Exception
-
+            Profile_choisi.Section = Avant
+            MessageBox.Show("Erreur : " + ex.Message)
+            Exit Sub
         End Try
 
-        ' Validate closes the form whether or not the values were stored.
         Me.Close()
 
     End Sub

@@ -52,12 +52,19 @@ Public Class Steel_grade_creator
     End Sub
 
     Private Sub B_Validate_Click(sender As Object, e As EventArgs) Handles B_Validate.Click
+        ' Both values are read, with either decimal separator, before anything is stored. An empty
+        ' or non-numeric entry shows the error and leaves the form open and the profile unchanged.
+        Dim fy, fu As Double
+        Try
+            fy = Convert.ToDouble(RealNumberFormat(TB_fy.Text))
+            fu = Convert.ToDouble(RealNumberFormat(TB_fu.Text))
+        Catch ex As Exception
+            MessageBox.Show("Erreur : " + ex.Message)
+            Exit Sub
+        End Try
         Profile_choisi.Nuance = 0
-        ' Nuance is already 0 when parsing runs. An empty or non-numeric entry throws here and
-        ' leaves the form open; if fu fails, fy is already written. Convert uses the current
-        ' culture's decimal separator.
-        Profile_choisi.fy = Convert.ToDouble(TB_fy.Text)
-        Profile_choisi.fu = Convert.ToDouble(TB_fu.Text)
+        Profile_choisi.fy = fy
+        Profile_choisi.fu = fu
         Close()
 
     End Sub

@@ -14,6 +14,7 @@ Public Class frm_CalculationSheet
     Private tabOptions() As String 'Table des options d'affichage
     Dim IsFirstPage As Boolean = True
     Dim nbCopies As Integer
+    Dim nbCopiesDemandees As Integer
     Dim myBrush As New SolidBrush(Color.Black)
     Private Sub GestionLangue()
         Dim tabtext As Dictionary(Of String, String)
@@ -23,6 +24,9 @@ Public Class frm_CalculationSheet
         '===========================
         'Initialisation des labels
         '===========================
+        ' Index 0 is the summary view and index 1 the detailed view; the index is the value stored
+        ' in NiveauNDC. Sized before the labels, so that a missing one leaves its option blank.
+        ReDim tabOptions(1)
         Try
             Me.Text = tabtext("CALSHEET")
             btn_Close.ToolTipText = tabtext("CLOSE")
@@ -34,9 +38,6 @@ Public Class frm_CalculationSheet
             btn_Summary.Text = tabtext("SUMMARY")
             btn_Options.Text = tabtext("OPTIONS")
 
-            ' Index 0 is the summary view and index 1 the detailed view; the index is the value
-            ' stored in NiveauNDC.
-            ReDim tabOptions(1)
             tabOptions(0) = tabtext("SYNTHESIS")
             tabOptions(1) = tabtext("DETAILED")
             Catch ex As Exception
@@ -68,7 +69,9 @@ Public Class frm_CalculationSheet
         '=========================
         'Initialisation ECRAN
         '=========================
-        MyNote.InitialisationAffichage(img_CalculationSheet.CreateGraphics(), img_CalculationSheet.Width) 'Initialise l'ecran pour le calcul du nombre de pages
+        Using g = img_CalculationSheet.CreateGraphics()
+            MyNote.InitialisationAffichage(g, img_CalculationSheet.Width) 'Initialise l'ecran pour le calcul du nombre de pages
+        End Using
 
         '=========================
         'Initialisation Scroll et variables globales 
@@ -227,13 +230,20 @@ Public Class frm_CalculationSheet
             ' afterwards.
             Dim oldIndPage As Integer = indPageEncours
             nbCopies = 1
+            ' The copies are printed below, one range after another, so the printer itself makes
+            ' only one; the dialog keeps the number asked for.
+            nbCopiesDemandees = PrintDocument.PrinterSettings.Copies
+            PrintDocument.PrinterSettings.Copies = 1
             indPageEncours = PrintDialog.PrinterSettings.FromPage - 1
             IsFirstPage = True
             PrintDocument.Print()
+            PrintDocument.PrinterSettings.Copies = nbCopiesDemandees
             indPageEncours = oldIndPage
             ' The print pass set up layout with printer graphics and page width, so the screen
             ' layout is set up again before repainting.
-            MyNote.InitialisationAffichage(img_CalculationSheet.CreateGraphics(), img_CalculationSheet.Width) 'Initialise l'ecran pour le calcul du nombre de pages
+            Using g = img_CalculationSheet.CreateGraphics()
+                MyNote.InitialisationAffichage(g, img_CalculationSheet.Width) 'Initialise l'ecran pour le calcul du nombre de pages
+            End Using
             img_CalculationSheet.Invalidate()
         End If
     End Sub
@@ -257,7 +267,7 @@ Public Class frm_CalculationSheet
         Else
             ' Each extra copy prints the range FromPage..ToPage again; nbCopies counts copies
             ' started, from 1.
-            If nbCopies < PrintDocument.PrinterSettings.Copies Then 'nb copies
+            If nbCopies < nbCopiesDemandees Then 'nb copies
                 nbCopies += 1
                 indPageEncours = PrintDocument.PrinterSettings.FromPage - 1 'On reinitialise le range
                 e.HasMorePages = True

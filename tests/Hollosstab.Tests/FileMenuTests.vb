@@ -8,6 +8,13 @@ Public Class FileMenuTests
         Return IO.File.ReadAllLines(path).ToDictionary(Function(l) l.Split("="c)(0).Trim, Function(l) l.Split("="c)(1).Trim)
     End Function
 
+    ''' <summary>
+    ''' Mono's message box draws its text itself and keeps it in a field.
+    ''' </summary>
+    Private Shared Function MessageText(box As Form) As String
+        Return CStr(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+    End Function
+
     <Fact>
     Public Sub SaveAsAsksForAFileAndSaveRewritesItWithoutAsking()
         Dim f = OpenMain()
@@ -46,6 +53,9 @@ Public Class FileMenuTests
         f.Close()
 
         Dim g = OpenMain()
+        ' A load ticked before opening is not in the file, so it goes.
+        g.CB_GyyDisLoad.Checked = True
+        Type(g.TB_GyyDisLoad, "5")
         WithAnswers(Sub() g.OpenTSMI.PerformClick(), ChooseFile(path))
         Assert.Equal("FRENCH", Langue)
         Assert.Equal("Fichier", g.FileTSMI.Text)
@@ -61,6 +71,7 @@ Public Class FileMenuTests
         Assert.True(g.CB_Q2yyEndMoments.Checked)
         Assert.Equal(-6.0, Chachargement.Q2yyMr)
         Assert.False(g.CB_GyyDisLoad.Checked)
+        Assert.Equal(0.0, Chachargement.GyyDisLoad)
         g.Close()
     End Sub
 
@@ -94,12 +105,27 @@ Public Class FileMenuTests
             Dim message As String = Nothing
             WithAnswers(Sub() f.OpenTSMI.PerformClick(), ChooseFile(path),
                         Sub(d)
-                            ' Mono's message box draws its text itself and keeps it in a field.
-                            message = CStr(d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d))
+                            message = MessageText(d)
                             Click("OK")(d)
                         End Sub)
             Assert.StartsWith("Erreur : ", message)
         Next
+        Assert.True(f.Visible)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ASaveThatCannotWriteShowsTheError()
+        Dim f = OpenMain()
+        ' A name that the program may not write to, here a folder's.
+        Nom_fichier = IO.Path.GetTempPath
+        Dim message As String = Nothing
+        WithAnswers(Sub() f.SaveTSMI.PerformClick(),
+                    Sub(d)
+                        message = MessageText(d)
+                        Click("OK")(d)
+                    End Sub)
+        Assert.StartsWith("Erreur : ", message)
         Assert.True(f.Visible)
         f.Close()
     End Sub

@@ -22,6 +22,34 @@ Public Class InputTests
                         g.B_Cancel.PerformClick()
                     End Sub)
         Assert.Equal(300.0, Profile_choisi.fy)
+        ' A strength that is not a number shows the error and changes nothing; either separator is
+        ' read. The message box opens from the dialog's own loop, where the next answer reaches it.
+        Dim afterError As (Boolean, Double, Double) = Nothing
+        Dim grade As Steel_grade_creator = Nothing
+        WithAnswers(Sub() f.RB_SOther.PerformClick(),
+                    Sub(d)
+                        grade = DirectCast(d, Steel_grade_creator)
+                        grade.TB_fy.Text = "320"
+                        grade.TB_fu.Text = "4l0"
+                        grade.BeginInvoke(New MethodInvoker(Sub()
+                                                                Try
+                                                                    grade.B_Validate.PerformClick()
+                                                                Catch ex As FormatException
+                                                                    ' Escaping, it would stop on Mono's crash dialog.
+                                                                    grade.Close()
+                                                                End Try
+                                                            End Sub))
+                    End Sub,
+                    Sub(box)
+                        Click("OK")(box)
+                        grade.BeginInvoke(New MethodInvoker(Sub()
+                                                                afterError = (grade.Visible, Profile_choisi.fy, Profile_choisi.fu)
+                                                                grade.TB_fu.Text = "430,5"
+                                                                grade.B_Validate.PerformClick()
+                                                            End Sub))
+                    End Sub)
+        Assert.Equal((True, 300.0, 410.0), afterError)
+        Assert.Equal((320.0, 430.5), (Profile_choisi.fy, Profile_choisi.fu))
         f.Close()
     End Sub
 
@@ -64,6 +92,45 @@ Public Class InputTests
         Assert.Equal(100.0, Profile_choisi.Section.Largeur)
         Assert.Equal("28.27", f.TB_Aire.Text)
         Assert.Equal("289.81", f.TB_Iy.Text)
+        ' A dimension that is not a number shows the error and keeps the form open; cancelling then
+        ' leaves the section as it was.
+        f.LB_Profile.SelectedIndex = 1
+        Dim before = (Profile_choisi.Section.Hauteur, Profile_choisi.Section.Epaisseur)
+        Dim stayedOpen = False
+        Dim creator As Profile_Creator = Nothing
+        WithAnswers(Sub() f.LB_Profile.SelectedIndex = 0,
+                    Sub(d)
+                        creator = DirectCast(d, Profile_Creator)
+                        creator.TB_1.Text = "120"
+                        creator.TB_2.Text = "ten"
+                        creator.BeginInvoke(New MethodInvoker(AddressOf creator.B_Validate.PerformClick))
+                    End Sub,
+                    Sub(box)
+                        Click("OK")(box)
+                        creator.BeginInvoke(New MethodInvoker(Sub()
+                                                                  stayedOpen = creator.Visible
+                                                                  creator.B_Cancel.PerformClick()
+                                                              End Sub))
+                    End Sub)
+        Assert.True(stayedOpen)
+        Assert.Equal(before, (Profile_choisi.Section.Hauteur, Profile_choisi.Section.Epaisseur))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AShortCatalogueListsTheProfilesItHolds()
+        Dim catalogue = Path_WorkRep & "/Bdd_SHS.csv"
+        Dim full = IO.File.ReadAllBytes(catalogue)
+        Dim f = OpenMain()
+        Try
+            IO.File.WriteAllLines(catalogue, IO.File.ReadAllLines(catalogue).Take(51))
+            f.RB_EN10219.Checked = True
+            f.RB_SHS.Checked = True
+            f.EnglishTSMI.PerformClick()
+            Assert.Equal(50 + 1, f.LB_Profile.Items.Count)
+        Finally
+            IO.File.WriteAllBytes(catalogue, full)
+        End Try
         f.Close()
     End Sub
 
