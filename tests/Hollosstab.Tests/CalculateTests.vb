@@ -180,14 +180,7 @@ Public Class CalculateTests
         Parametres_calcul.DefBMethod = True
         Parametres_calcul.StrBMethod = False
         f.RB_EHS.Checked = True
-        WithAnswers(Sub() f.LB_Profile.SelectedIndex = 0,
-                    Sub(d)
-                        Dim c = DirectCast(d, Profile_Creator)
-                        c.TB_1.Text = "100"
-                        c.TB_2.Text = "50"
-                        c.TB_3.Text = "16"
-                        c.B_Validate.PerformClick()
-                    End Sub)
+        WithAnswers(Sub() f.LB_Profile.SelectedIndex = 0, CustomProfile("100", "50", "16"))
         Type(f.TB_GAxialEffort, "300")
         Calculate(f)
         ' At most 15 yield strains: a factor a little above alpha_pl / alpha_el, not thousands.

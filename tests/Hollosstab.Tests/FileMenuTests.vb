@@ -78,13 +78,7 @@ Public Class FileMenuTests
     <Fact>
     Public Sub OpenReadsACustomProfileBack()
         Dim f = OpenMain()
-        WithAnswers(Sub() f.LB_Profile.SelectedIndex = 0,
-                    Sub(d)
-                        Dim c = DirectCast(d, Profile_Creator)
-                        c.TB_1.Text = "150"
-                        c.TB_2.Text = "12"
-                        c.B_Validate.PerformClick()
-                    End Sub)
+        WithAnswers(Sub() f.LB_Profile.SelectedIndex = 0, CustomProfile("150", "12"))
         Dim path = StudyFile()
         WithAnswers(Sub() f.SaveAsTSMI.PerformClick(), ChooseFile(path), Click("OK"))
         f.Close()

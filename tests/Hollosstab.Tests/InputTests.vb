@@ -81,13 +81,7 @@ Public Class InputTests
         Assert.Equal(Math.Round(Inertie_zzRHS(200, 100, 10, 10, 15), 2).ToString, f.TB_Iz.Text)
 
         f.RB_CHS.Checked = True
-        WithAnswers(Sub() f.LB_Profile.SelectedIndex = 0,
-                    Sub(d)
-                        Dim c = DirectCast(d, Profile_Creator)
-                        c.TB_1.Text = "100"
-                        c.TB_2.Text = "10"
-                        c.B_Validate.PerformClick()
-                    End Sub)
+        WithAnswers(Sub() f.LB_Profile.SelectedIndex = 0, CustomProfile("100", "10"))
         Assert.Equal("Customed profile", Profile_choisi.Section.Nom)
         Assert.Equal(100.0, Profile_choisi.Section.Largeur)
         Assert.Equal("28.27", f.TB_Aire.Text)

@@ -60,6 +60,20 @@ Module Ui
                End Sub
     End Function
 
+    ''' <summary>
+    ''' Fills the custom-profile form's boxes TB_1, TB_2, ... in turn and validates.
+    ''' </summary>
+    Function CustomProfile(ParamArray dimensions() As String) As Action(Of Form)
+        Return Sub(d)
+                   Dim c = DirectCast(d, Profile_Creator)
+                   Dim boxes = {c.TB_1, c.TB_2, c.TB_3, c.TB_4, c.TB_5}
+                   For i = 0 To dimensions.Length - 1
+                       boxes(i).Text = dimensions(i)
+                   Next
+                   c.B_Validate.PerformClick()
+               End Sub
+    End Function
+
     Function Controls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
     End Function
