@@ -3,7 +3,7 @@
 ' EHS_ElasticBucklingHollowSectionMembers.exe and EHS_Plastic_Load_Parameter.exe. The install
 ' step copies this one program under the four names; it tells which it is by its own file name,
 ' reads that program's input file from the current directory and writes its output files there:
-' the files that Form1.7.vb and Mod_Graphiques.vb write and read. Every number comes from the
+' the files that Form1.Calculate.vb and Mod_Graphiques.vb write and read. Every number comes from the
 ' input: closed-form plate and shell buckling for the critical factor, a rigid-plastic fibre
 ' model for the plastic factor.
 Imports System.Globalization
