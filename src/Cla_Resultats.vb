@@ -23,8 +23,8 @@ Public Class Cla_Resultats
     Public comb_def As Integer
     Public pos_def As Integer
     Public RHS_KhiLRel_min_prep As Double
-    Public RHS_lamdbaGy As Double
-    Public RHS_lamdbaGz As Double
+    Public RHS_lambdaGy As Double
+    Public RHS_lambdaGz As Double
     Public EHS_LambdaG As Double
     Public RHS_KhiGy As Double
     Public RHS_KhiGz As Double

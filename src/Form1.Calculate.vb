@@ -1193,25 +1193,25 @@ Partial Public Class Form1
         ' either.
         If TB_Q1AxialEffort.Text = 0 And CB_Q1yyDisLoad.Checked = False And CB_Q1yyPointLoad.Checked = False And CB_Q1yyEndMoments.Checked = False And _
                         CB_Q1zzDisLoad.Checked = False And CB_Q1zzPointLoad.Checked = False And CB_Q1zzEndMoments.Checked = False Then
-            Chachargement.Q1_unloaded = True
+            Chargement.Q1_unloaded = True
         Else
-            Chachargement.Q1_unloaded = False
+            Chargement.Q1_unloaded = False
         End If
 
         If TB_Q2AxialEffort.Text = 0 And CB_Q2yyDisLoad.Checked = False And CB_Q2yyPointLoad.Checked = False And CB_Q2yyEndMoments.Checked = False And _
                         CB_Q2zzDisLoad.Checked = False And CB_Q2zzPointLoad.Checked = False And CB_Q2zzEndMoments.Checked = False Then
-            Chachargement.Q2_unloaded = True
+            Chargement.Q2_unloaded = True
         Else
-            Chachargement.Q2_unloaded = False
+            Chargement.Q2_unloaded = False
         End If
 
         ' Only the yy bending options of G, Q1 and Q2 count here, and axial efforts do not.
         If CB_GyyDisLoad.Checked = False And CB_GyyPointLoad.Checked = False And CB_GyyEndMoments.Checked = False And _
             CB_Q1yyDisLoad.Checked = False And CB_Q1yyPointLoad.Checked = False And CB_Q1yyEndMoments.Checked = False And _
             CB_Q2yyDisLoad.Checked = False And CB_Q2yyPointLoad.Checked = False And CB_Q2yyEndMoments.Checked = False Then
-            Chachargement.axe_y_unloaded = True
+            Chargement.axe_y_unloaded = True
         Else
-            Chachargement.axe_y_unloaded = False
+            Chargement.axe_y_unloaded = False
         End If
 
 

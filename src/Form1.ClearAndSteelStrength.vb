@@ -23,8 +23,8 @@ Partial Public Class Form1
             Next
         Next
         Res.RHS_KhiLRel_min_prep = 0
-        Res.RHS_lamdbaGy = 0
-        Res.RHS_lamdbaGz = 0
+        Res.RHS_lambdaGy = 0
+        Res.RHS_lambdaGz = 0
         Res.EHS_LambdaG = Nothing
         Res.RHS_KhiGy = 0
         Res.RHS_KhiGz = 0

@@ -217,8 +217,8 @@ Partial Class Form1
         Me.TB_Wply = New System.Windows.Forms.TextBox()
         Me.TB_Wely = New System.Windows.Forms.TextBox()
         Me.TB_Aire = New System.Windows.Forms.TextBox()
-        Me.GB_Lenght = New System.Windows.Forms.GroupBox()
-        Me.L_LenghtUnit = New System.Windows.Forms.Label()
+        Me.GB_Length = New System.Windows.Forms.GroupBox()
+        Me.L_LengthUnit = New System.Windows.Forms.Label()
         Me.TB_L = New System.Windows.Forms.TextBox()
         Me.L_L = New System.Windows.Forms.Label()
         Me.L_ExistingProf = New System.Windows.Forms.Label()
@@ -271,7 +271,7 @@ Partial Class Form1
         Me.GB_LoadsFac.SuspendLayout()
         Me.Tab_GenPar.SuspendLayout()
         CType(Me.PB_Profile, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.GB_Lenght.SuspendLayout()
+        Me.GB_Length.SuspendLayout()
         Me.GB_Sections.SuspendLayout()
         Me.GB_EurStand.SuspendLayout()
         Me.GB_SteelGrade.SuspendLayout()
@@ -2180,7 +2180,7 @@ Partial Class Form1
         Me.Tab_GenPar.Controls.Add(Me.TB_Wply)
         Me.Tab_GenPar.Controls.Add(Me.TB_Wely)
         Me.Tab_GenPar.Controls.Add(Me.TB_Aire)
-        Me.Tab_GenPar.Controls.Add(Me.GB_Lenght)
+        Me.Tab_GenPar.Controls.Add(Me.GB_Length)
         Me.Tab_GenPar.Controls.Add(Me.L_ExistingProf)
         Me.Tab_GenPar.Controls.Add(Me.LB_Profile)
         Me.Tab_GenPar.Controls.Add(Me.GB_Sections)
@@ -2436,26 +2436,26 @@ Partial Class Form1
         Me.TB_Aire.TabIndex = 16
         Me.TB_Aire.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'GB_Lenght
+        'GB_Length
         '
-        Me.GB_Lenght.Controls.Add(Me.L_LenghtUnit)
-        Me.GB_Lenght.Controls.Add(Me.TB_L)
-        Me.GB_Lenght.Controls.Add(Me.L_L)
-        Me.GB_Lenght.Location = New System.Drawing.Point(15, 334)
-        Me.GB_Lenght.Name = "GB_Lenght"
-        Me.GB_Lenght.Size = New System.Drawing.Size(175, 52)
-        Me.GB_Lenght.TabIndex = 7
-        Me.GB_Lenght.TabStop = False
-        Me.GB_Lenght.Text = "Length"
+        Me.GB_Length.Controls.Add(Me.L_LengthUnit)
+        Me.GB_Length.Controls.Add(Me.TB_L)
+        Me.GB_Length.Controls.Add(Me.L_L)
+        Me.GB_Length.Location = New System.Drawing.Point(15, 334)
+        Me.GB_Length.Name = "GB_Length"
+        Me.GB_Length.Size = New System.Drawing.Size(175, 52)
+        Me.GB_Length.TabIndex = 7
+        Me.GB_Length.TabStop = False
+        Me.GB_Length.Text = "Length"
         '
-        'L_LenghtUnit
+        'L_LengthUnit
         '
-        Me.L_LenghtUnit.AutoSize = True
-        Me.L_LenghtUnit.Location = New System.Drawing.Point(85, 24)
-        Me.L_LenghtUnit.Name = "L_LenghtUnit"
-        Me.L_LenghtUnit.Size = New System.Drawing.Size(15, 13)
-        Me.L_LenghtUnit.TabIndex = 2
-        Me.L_LenghtUnit.Text = "m"
+        Me.L_LengthUnit.AutoSize = True
+        Me.L_LengthUnit.Location = New System.Drawing.Point(85, 24)
+        Me.L_LengthUnit.Name = "L_LengthUnit"
+        Me.L_LengthUnit.Size = New System.Drawing.Size(15, 13)
+        Me.L_LengthUnit.TabIndex = 2
+        Me.L_LengthUnit.Text = "m"
         '
         'TB_L
         '
@@ -2744,8 +2744,8 @@ Partial Class Form1
         Me.Tab_GenPar.ResumeLayout(False)
         Me.Tab_GenPar.PerformLayout()
         CType(Me.PB_Profile, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.GB_Lenght.ResumeLayout(False)
-        Me.GB_Lenght.PerformLayout()
+        Me.GB_Length.ResumeLayout(False)
+        Me.GB_Length.PerformLayout()
         Me.GB_Sections.ResumeLayout(False)
         Me.GB_Sections.PerformLayout()
         Me.GB_EurStand.ResumeLayout(False)

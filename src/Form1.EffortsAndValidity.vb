@@ -8,35 +8,35 @@ Partial Public Class Form1
     Public Sub Remplissage_efforts()
 
         '3nts du tableau : Position                  | Combinaison                 | Direction    | Efforts
-        Dim gyyDisLoad As Double = Chachargement.GyyDisLoad
-        Dim gyyPointLoad As Double = Chachargement.GyyPointLoad
-        Dim gyyMl As Double = Chachargement.GyyMl
-        Dim gyyMr As Double = Chachargement.GyyMr
+        Dim gyyDisLoad As Double = Chargement.GyyDisLoad
+        Dim gyyPointLoad As Double = Chargement.GyyPointLoad
+        Dim gyyMl As Double = Chargement.GyyMl
+        Dim gyyMr As Double = Chargement.GyyMr
 
-        Dim gzzDisLoad As Double = Chachargement.GzzDisLoad
-        Dim gzzPointLoad As Double = Chachargement.GzzPointLoad
-        Dim gzzMl As Double = Chachargement.GzzMl
-        Dim gzzMr As Double = Chachargement.GzzMr
+        Dim gzzDisLoad As Double = Chargement.GzzDisLoad
+        Dim gzzPointLoad As Double = Chargement.GzzPointLoad
+        Dim gzzMl As Double = Chargement.GzzMl
+        Dim gzzMr As Double = Chargement.GzzMr
 
-        Dim q1yyDisLoad As Double = Chachargement.Q1yyDisLoad
-        Dim q1yyPointLoad As Double = Chachargement.Q1yyPointLoad
-        Dim q1yyMl As Double = Chachargement.Q1yyMl
-        Dim q1yyMr As Double = Chachargement.Q1yyMr
+        Dim q1yyDisLoad As Double = Chargement.Q1yyDisLoad
+        Dim q1yyPointLoad As Double = Chargement.Q1yyPointLoad
+        Dim q1yyMl As Double = Chargement.Q1yyMl
+        Dim q1yyMr As Double = Chargement.Q1yyMr
 
-        Dim q1zzDisLoad As Double = Chachargement.Q1zzDisLoad
-        Dim q1zzPointLoad As Double = Chachargement.Q1zzPointLoad
-        Dim q1zzMl As Double = Chachargement.Q1zzMl
-        Dim q1zzMr As Double = Chachargement.Q1zzMr
+        Dim q1zzDisLoad As Double = Chargement.Q1zzDisLoad
+        Dim q1zzPointLoad As Double = Chargement.Q1zzPointLoad
+        Dim q1zzMl As Double = Chargement.Q1zzMl
+        Dim q1zzMr As Double = Chargement.Q1zzMr
 
-        Dim q2yyDisLoad As Double = Chachargement.Q2yyDisLoad
-        Dim q2yyPointLoad As Double = Chachargement.Q2yyPointLoad
-        Dim q2yyMl As Double = Chachargement.Q2yyMl
-        Dim q2yyMr As Double = Chachargement.Q2yyMr
+        Dim q2yyDisLoad As Double = Chargement.Q2yyDisLoad
+        Dim q2yyPointLoad As Double = Chargement.Q2yyPointLoad
+        Dim q2yyMl As Double = Chargement.Q2yyMl
+        Dim q2yyMr As Double = Chargement.Q2yyMr
 
-        Dim q2zzDisLoad As Double = Chachargement.Q2zzDisLoad
-        Dim q2zzPointLoad As Double = Chachargement.Q2zzPointLoad
-        Dim q2zzMl As Double = Chachargement.Q2zzMl
-        Dim q2zzMr As Double = Chachargement.Q2zzMr
+        Dim q2zzDisLoad As Double = Chargement.Q2zzDisLoad
+        Dim q2zzPointLoad As Double = Chargement.Q2zzPointLoad
+        Dim q2zzMl As Double = Chargement.Q2zzMl
+        Dim q2zzMr As Double = Chargement.Q2zzMr
 
 
         ' Eleven sections at x = 0, 0.1 … 1.0 of the span. Res.efforts is indexed (section,
@@ -47,27 +47,27 @@ Partial Public Class Form1
         For i As Integer = 0 To 10
             'Efforts normaux 
 
-            Res.efforts(i, 0, 0) = Poupoutre.GammaGsup * Chachargement.GAxialEffort + Poupoutre.GammaQ * Chachargement.Q1AxialEffort + (Poupoutre.GammaQ * Poupoutre.Psi02 * Chachargement.Q2AxialEffort)
+            Res.efforts(i, 0, 0) = Poutre.GammaGsup * Chargement.GAxialEffort + Poutre.GammaQ * Chargement.Q1AxialEffort + (Poutre.GammaQ * Poutre.Psi02 * Chargement.Q2AxialEffort)
             ' The axial force does not depend on i, so every section gets the same four values.
             ' Example for combination 0: G = 10, Q1 = 4, Q2 = 2, GammaGsup = 1.35, GammaQ = 1.5,
             ' Psi02 = 1.2 gives 13.5 + 6 + 3.6 = 23.1.
-            Res.efforts(i, 1, 0) = Poupoutre.GammaGsup * Chachargement.GAxialEffort + Poupoutre.GammaQ * Poupoutre.Psi01 * Chachargement.Q1AxialEffort + (Poupoutre.GammaQ * Chachargement.Q2AxialEffort)
-            Res.efforts(i, 2, 0) = Poupoutre.GammaGinf * Chachargement.GAxialEffort + Poupoutre.GammaQ * Chachargement.Q1AxialEffort + (Poupoutre.GammaQ * Poupoutre.Psi02 * Chachargement.Q2AxialEffort)
-            Res.efforts(i, 3, 0) = Poupoutre.GammaGinf * Chachargement.GAxialEffort + Poupoutre.GammaQ * Poupoutre.Psi01 * Chachargement.Q1AxialEffort + (Poupoutre.GammaQ * Chachargement.Q2AxialEffort)
+            Res.efforts(i, 1, 0) = Poutre.GammaGsup * Chargement.GAxialEffort + Poutre.GammaQ * Poutre.Psi01 * Chargement.Q1AxialEffort + (Poutre.GammaQ * Chargement.Q2AxialEffort)
+            Res.efforts(i, 2, 0) = Poutre.GammaGinf * Chargement.GAxialEffort + Poutre.GammaQ * Chargement.Q1AxialEffort + (Poutre.GammaQ * Poutre.Psi02 * Chargement.Q2AxialEffort)
+            Res.efforts(i, 3, 0) = Poutre.GammaGinf * Chargement.GAxialEffort + Poutre.GammaQ * Poutre.Psi01 * Chargement.Q1AxialEffort + (Poutre.GammaQ * Chargement.Q2AxialEffort)
 
             'Moment selon y 
-            Res.efforts(i, 0, 1) = (Poupoutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poupoutre.GammaQ * Poupoutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 0, 1) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
             ' Moments follow the same combination pattern as the axial forces. CSng(i / 10) is the
             ' fraction x because / is floating-point division in VB, so i = 5 yields exactly 0.5.
-            Res.efforts(i, 1, 1) = (Poupoutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poupoutre.GammaQ * Poupoutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
-            Res.efforts(i, 2, 1) = (Poupoutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poupoutre.GammaQ * Poupoutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
-            Res.efforts(i, 3, 1) = (Poupoutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poupoutre.GammaQ * Poupoutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 1, 1) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 2, 1) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 3, 1) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
             'Moment selon z
-            Res.efforts(i, 0, 2) = (Poupoutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poupoutre.GammaQ * Poupoutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 0, 2) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
             ' The z moments use the zz loads with the same factors as the y moments above.
-            Res.efforts(i, 1, 2) = (Poupoutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poupoutre.GammaQ * Poupoutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
-            Res.efforts(i, 2, 2) = (Poupoutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poupoutre.GammaQ * Poupoutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
-            Res.efforts(i, 3, 2) = (Poupoutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poupoutre.GammaQ * Poupoutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poupoutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 1, 2) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 2, 2) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 3, 2) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
         Next
 
     End Sub
@@ -80,7 +80,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Function Moment_selon_x(ByVal x As Single, ByVal p As Double, ByVal F As Double, ByVal Ml As Double, ByVal Mr As Double) As Object
         Dim moment As Double
-        Dim longueur As Double = Poupoutre.Longueur
+        Dim longueur As Double = Poutre.Longueur
         ' Left-end reaction chosen so that the moment comes out as exactly Ml at x = 0 and Mr at x
         ' = 1. Longueur must be nonzero; at zero this Double division gives infinity or NaN rather
         ' than throwing. Example: L = 10, p = 2, F = 0, Ml = Mr = 0 gives a reaction of 10 and a
@@ -343,14 +343,14 @@ Partial Public Class Form1
         ' Item throws KeyNotFoundException if the dictionary for Langue has no "DOMVAL" entry.
         RTB_DomVal.SelectedText = language.Item("DOMVAL") & vbNewLine
 
-        If Poupoutre.Longueur <= 0 Then
+        If Poutre.Longueur <= 0 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "L > 0" & vbNewLine
         End If
 
 
-        If Poupoutre.GammaGsup < 1 Or Poupoutre.GammaGsup > 2 Then
+        If Poutre.GammaGsup < 1 Or Poutre.GammaGsup > 2 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "1 < "
@@ -367,7 +367,7 @@ Partial Public Class Form1
             RTB_DomVal.SelectedText = "< 2" & vbNewLine
         End If
 
-        If Poupoutre.GammaGinf < 1 Or Poupoutre.GammaGinf > 2 Then
+        If Poutre.GammaGinf < 1 Or Poutre.GammaGinf > 2 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "1 < "
@@ -381,7 +381,7 @@ Partial Public Class Form1
             RTB_DomVal.SelectedText = "< 2" & vbNewLine
         End If
 
-        If Poupoutre.GammaQ < 1 Or Poupoutre.GammaQ > 2 Then
+        If Poutre.GammaQ < 1 Or Poutre.GammaQ > 2 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "1 < "
@@ -395,7 +395,7 @@ Partial Public Class Form1
             RTB_DomVal.SelectedText = "< 2" & vbNewLine
         End If
 
-        If Poupoutre.Psi01 < 1 Or Poupoutre.Psi01 > 2 Then
+        If Poutre.Psi01 < 1 Or Poutre.Psi01 > 2 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "1 < "
@@ -409,7 +409,7 @@ Partial Public Class Form1
             RTB_DomVal.SelectedText = "< 2" & vbNewLine
         End If
 
-        If Poupoutre.Psi02 < 1 Or Poupoutre.Psi02 > 2 Then
+        If Poutre.Psi02 < 1 Or Poutre.Psi02 > 2 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "1 < "
@@ -423,7 +423,7 @@ Partial Public Class Form1
             RTB_DomVal.SelectedText = "< 2" & vbNewLine
         End If
 
-        If Poupoutre.GammaM0 < 1 Or Poupoutre.GammaM0 > 2 Then
+        If Poutre.GammaM0 < 1 Or Poutre.GammaM0 > 2 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "1 < "
@@ -437,7 +437,7 @@ Partial Public Class Form1
             RTB_DomVal.SelectedText = "< 2" & vbNewLine
         End If
 
-        If Poupoutre.GammaM1 < 1 Or Poupoutre.GammaM1 > 2 Then
+        If Poutre.GammaM1 < 1 Or Poutre.GammaM1 > 2 Then
             validity = False
             RTB_DomVal.SelectionFont = fontarial
             RTB_DomVal.SelectedText = "1 < "

@@ -9,9 +9,9 @@ Partial Public Class Form1
             ' With "," as separator, "1.000" becomes "1,000" and parses as 1, so a dot used for
             ' thousands is read as a decimal point.
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2zzPointLoad = Convert.ToDouble(Replace(TB_Q2zzPointLoad.Text, ",", "."))
+                Chargement.Q2zzPointLoad = Convert.ToDouble(Replace(TB_Q2zzPointLoad.Text, ",", "."))
             Else
-                Chachargement.Q2zzPointLoad = Convert.ToDouble(Replace(TB_Q2zzPointLoad.Text, ".", ","))
+                Chargement.Q2zzPointLoad = Convert.ToDouble(Replace(TB_Q2zzPointLoad.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -25,9 +25,9 @@ Partial Public Class Form1
         Try
             PB_Q2zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2zzMl = Convert.ToDouble(Replace(TB_Q2zzMl.Text, ",", "."))
+                Chargement.Q2zzMl = Convert.ToDouble(Replace(TB_Q2zzMl.Text, ",", "."))
             Else
-                Chachargement.Q2zzMl = Convert.ToDouble(Replace(TB_Q2zzMl.Text, ".", ","))
+                Chargement.Q2zzMl = Convert.ToDouble(Replace(TB_Q2zzMl.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -40,9 +40,9 @@ Partial Public Class Form1
         Try
             PB_Q2zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2zzMr = Convert.ToDouble(Replace(TB_Q2zzMr.Text, ",", "."))
+                Chargement.Q2zzMr = Convert.ToDouble(Replace(TB_Q2zzMr.Text, ",", "."))
             Else
-                Chachargement.Q2zzMr = Convert.ToDouble(Replace(TB_Q2zzMr.Text, ".", ","))
+                Chargement.Q2zzMr = Convert.ToDouble(Replace(TB_Q2zzMr.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -57,9 +57,9 @@ Partial Public Class Form1
     Private Sub TB_L_TextChanged(sender As Object, e As EventArgs) Handles TB_L.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.Longueur = Convert.ToDouble(Replace(TB_L.Text, ",", "."))
+                Poutre.Longueur = Convert.ToDouble(Replace(TB_L.Text, ",", "."))
             Else
-                Poupoutre.Longueur = Convert.ToDouble(Replace(TB_L.Text, ".", ","))
+                Poutre.Longueur = Convert.ToDouble(Replace(TB_L.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -70,9 +70,9 @@ Partial Public Class Form1
     Private Sub TB_GammaGsup_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaGsup.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.GammaGsup = Convert.ToDouble(Replace(TB_GammaGsup.Text, ",", "."))
+                Poutre.GammaGsup = Convert.ToDouble(Replace(TB_GammaGsup.Text, ",", "."))
             Else
-                Poupoutre.GammaGsup = Convert.ToDouble(Replace(TB_GammaGsup.Text, ".", ","))
+                Poutre.GammaGsup = Convert.ToDouble(Replace(TB_GammaGsup.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -83,9 +83,9 @@ Partial Public Class Form1
     Private Sub TB_GammaGinf_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaGinf.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.GammaGinf = Convert.ToDouble(Replace(TB_GammaGinf.Text, ",", "."))
+                Poutre.GammaGinf = Convert.ToDouble(Replace(TB_GammaGinf.Text, ",", "."))
             Else
-                Poupoutre.GammaGinf = Convert.ToDouble(Replace(TB_GammaGinf.Text, ".", ","))
+                Poutre.GammaGinf = Convert.ToDouble(Replace(TB_GammaGinf.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -96,9 +96,9 @@ Partial Public Class Form1
     Private Sub TB_GammaQ_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaQ.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.GammaQ = Convert.ToDouble(Replace(TB_GammaQ.Text, ",", "."))
+                Poutre.GammaQ = Convert.ToDouble(Replace(TB_GammaQ.Text, ",", "."))
             Else
-                Poupoutre.GammaQ = Convert.ToDouble(Replace(TB_GammaQ.Text, ".", ","))
+                Poutre.GammaQ = Convert.ToDouble(Replace(TB_GammaQ.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -109,9 +109,9 @@ Partial Public Class Form1
     Private Sub TB_Psi01_TextChanged(sender As Object, e As EventArgs) Handles TB_Psi01.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.Psi01 = Convert.ToDouble(Replace(TB_Psi01.Text, ",", "."))
+                Poutre.Psi01 = Convert.ToDouble(Replace(TB_Psi01.Text, ",", "."))
             Else
-                Poupoutre.Psi01 = Convert.ToDouble(Replace(TB_Psi01.Text, ".", ","))
+                Poutre.Psi01 = Convert.ToDouble(Replace(TB_Psi01.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -122,9 +122,9 @@ Partial Public Class Form1
     Private Sub TB_Psi02_TextChanged(sender As Object, e As EventArgs) Handles TB_Psi02.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.Psi02 = Convert.ToDouble(Replace(TB_Psi02.Text, ",", "."))
+                Poutre.Psi02 = Convert.ToDouble(Replace(TB_Psi02.Text, ",", "."))
             Else
-                Poupoutre.Psi02 = Convert.ToDouble(Replace(TB_Psi02.Text, ".", ","))
+                Poutre.Psi02 = Convert.ToDouble(Replace(TB_Psi02.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -135,9 +135,9 @@ Partial Public Class Form1
     Private Sub TB_GammaM0_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaM0.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.GammaM0 = Convert.ToDouble(Replace(TB_GammaM0.Text, ",", "."))
+                Poutre.GammaM0 = Convert.ToDouble(Replace(TB_GammaM0.Text, ",", "."))
             Else
-                Poupoutre.GammaM0 = Convert.ToDouble(Replace(TB_GammaM0.Text, ".", ","))
+                Poutre.GammaM0 = Convert.ToDouble(Replace(TB_GammaM0.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -148,9 +148,9 @@ Partial Public Class Form1
     Private Sub TB_GammaM1_TextChanged(sender As Object, e As EventArgs) Handles TB_GammaM1.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Poupoutre.GammaM1 = Convert.ToDouble(Replace(TB_GammaM1.Text, ",", "."))
+                Poutre.GammaM1 = Convert.ToDouble(Replace(TB_GammaM1.Text, ",", "."))
             Else
-                Poupoutre.GammaM1 = Convert.ToDouble(Replace(TB_GammaM1.Text, ".", ","))
+                Poutre.GammaM1 = Convert.ToDouble(Replace(TB_GammaM1.Text, ".", ","))
             End If
 
         Catch ex As Exception
@@ -187,11 +187,11 @@ Partial Public Class Form1
                     ' calls targeting this file.
                     Nom_fichier = dlg.FileName
 
-                    For Each Tata In Data
+                    For Each Champ In Data
                         ' The open routine splits each line on "=" and trims both sides. The
                         ' spaces are cosmetic, but a key or value containing "=" would be cut
                         ' short on reload.
-                        SW.WriteLine(Tata.Key + " = " + Tata.Value)
+                        SW.WriteLine(Champ.Key + " = " + Champ.Value)
                     Next
                 End Using
                 MessageBox.Show(Dictio("DOCSAVED"))
@@ -214,7 +214,7 @@ Partial Public Class Form1
         Try
             Dim dlg As OpenFileDialog = New OpenFileDialog
             Dim List As List(Of String()) = New List(Of String())
-            Dim Tata As String()
+            Dim Champs As String()
             Dim Data As Dictionary(Of String, String) = New Dictionary(Of String, String)
             dlg.Filter = "Fichier .Hls|*.hls"
             Dim Result As DialogResult = dlg.ShowDialog() 'Ouvrir la fenetre open
@@ -229,11 +229,11 @@ Partial Public Class Form1
                     ' Exactly 47 lines are read. A shorter file makes ReadLine return Nothing and
                     ' the Split throws, and extra lines are ignored.
                     For i = 0 To 46 'Le nombre correspond au nombre de données dans hls (nb data in file.hls +-1)
-                        ' A line without "=" gives a one-element array, and Tata(1) then throws.
-                        Tata = SR.ReadLine.Split("=")   'Jusqu'à aller chercher toutes les données et...
+                        ' A line without "=" gives a one-element array, and Champs(1) then throws.
+                        Champs = SR.ReadLine.Split("=")   'Jusqu'à aller chercher toutes les données et...
                         ' Add throws on a repeated key, which aborts the whole load through the
                         ' Catch below.
-                        Data.Add(Tata(0).Trim, Tata(1).Trim)    '...les organiser sous forme de dictionnaires
+                        Data.Add(Champs(0).Trim, Champs(1).Trim)    '...les organiser sous forme de dictionnaires
                     Next
                 End Using
 
@@ -536,8 +536,8 @@ Partial Public Class Form1
                 ' same way.
                 Using SW As New System.IO.StreamWriter(Nom_fichier, False, System.Text.Encoding.Default)
 
-                    For Each Tata In Data
-                        SW.WriteLine(Tata.Key + " = " + Tata.Value)
+                    For Each Champ In Data
+                        SW.WriteLine(Champ.Key + " = " + Champ.Value)
                     Next
 
                 End Using

@@ -53,7 +53,7 @@ Partial Public Class Form1
         CB_Q2zzEndMoments.Checked = False
     End Sub
 
-    Private Sub FermerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CloseTSMI.Click
+    Private Sub CloseTSMI_Click(sender As Object, e As EventArgs) Handles CloseTSMI.Click
         Dim choix As DialogResult
         Dim Dico = Mod_Dico.Dictionnaire(Langue)
         choix = MessageBox.Show(Dico("QUITMESSAGE"), "Confirmation", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)

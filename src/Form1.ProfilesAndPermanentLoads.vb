@@ -346,16 +346,16 @@ Partial Public Class Form1
         ' and the indicator in their previous state.
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GAxialEffort = Convert.ToDouble(Replace(TB_GAxialEffort.Text, ",", "."))
+                Chargement.GAxialEffort = Convert.ToDouble(Replace(TB_GAxialEffort.Text, ",", "."))
             Else
-                Chachargement.GAxialEffort = Convert.ToDouble(Replace(TB_GAxialEffort.Text, ".", ","))
+                Chargement.GAxialEffort = Convert.ToDouble(Replace(TB_GAxialEffort.Text, ".", ","))
             End If
             ' Sign convention: negative means tension, positive means compression, and zero hides
             ' the indicator.
-            If Chachargement.GAxialEffort < 0 Then
+            If Chargement.GAxialEffort < 0 Then
                 L_GIndicN.Text = "Traction"
                 L_GIndicN.Visible = True
-            ElseIf Chachargement.GAxialEffort > 0 Then
+            ElseIf Chargement.GAxialEffort > 0 Then
                 L_GIndicN.Text = "Compression"
                 L_GIndicN.Visible = True
             Else
@@ -374,7 +374,7 @@ Partial Public Class Form1
         Else
             TB_GyyDisLoad.Enabled = False
             ' Setting Text still works on a disabled box and fires TB_GyyDisLoad_TextChanged. That
-            ' handler zeroes Chachargement.GyyDisLoad and redraws the diagram.
+            ' handler zeroes Chargement.GyyDisLoad and redraws the diagram.
             TB_GyyDisLoad.Text = 0
         End If
         Onglet_res_mode_brouillard()
@@ -385,7 +385,7 @@ Partial Public Class Form1
             TB_GyyPointLoad.Enabled = True
         Else
             TB_GyyPointLoad.Enabled = False
-            ' The reset goes through TB_GyyPointLoad_TextChanged, so Chachargement.GyyPointLoad is
+            ' The reset goes through TB_GyyPointLoad_TextChanged, so Chargement.GyyPointLoad is
             ' zeroed as well.
             TB_GyyPointLoad.Text = 0
         End If
@@ -400,7 +400,7 @@ Partial Public Class Form1
             TB_GyyMl.Enabled = False
             TB_GyyMr.Enabled = False
 
-            ' The reset goes through TB_GyyMl_TextChanged, so Chachargement.GyyMl is zeroed as
+            ' The reset goes through TB_GyyMl_TextChanged, so Chargement.GyyMl is zeroed as
             ' well.
             TB_GyyMl.Text = 0
             TB_GyyMr.Text = 0
@@ -444,7 +444,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PB_Gyy_Paint(sender As Object, e As PaintEventArgs) Handles PB_Gyy.Paint
-        ' Diag_moment is given the text boxes themselves, not the parsed Chachargement values, so
+        ' Diag_moment is given the text boxes themselves, not the parsed Chargement values, so
         ' the diagram follows the typed text.
         Diag_moment(PB_Gyy, TB_L, TB_GyyDisLoad, TB_GyyPointLoad, TB_GyyMl, TB_GyyMr, e)
     End Sub
@@ -455,9 +455,9 @@ Partial Public Class Form1
             ' not parse.
             PB_Gyy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GyyDisLoad = Convert.ToDouble(Replace(TB_GyyDisLoad.Text, ",", "."))
+                Chargement.GyyDisLoad = Convert.ToDouble(Replace(TB_GyyDisLoad.Text, ",", "."))
             Else
-                Chachargement.GyyDisLoad = Convert.ToDouble(Replace(TB_GyyDisLoad.Text, ".", ","))
+                Chargement.GyyDisLoad = Convert.ToDouble(Replace(TB_GyyDisLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -468,9 +468,9 @@ Partial Public Class Form1
         Try
             PB_Gyy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GyyPointLoad = Convert.ToDouble(Replace(TB_GyyPointLoad.Text, ",", "."))
+                Chargement.GyyPointLoad = Convert.ToDouble(Replace(TB_GyyPointLoad.Text, ",", "."))
             Else
-                Chachargement.GyyPointLoad = Convert.ToDouble(Replace(TB_GyyPointLoad.Text, ".", ","))
+                Chargement.GyyPointLoad = Convert.ToDouble(Replace(TB_GyyPointLoad.Text, ".", ","))
             End If
         Catch ex As Exception
 
@@ -482,9 +482,9 @@ Partial Public Class Form1
         Try
             PB_Gyy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GyyMl = Convert.ToDouble(Replace(TB_GyyMl.Text, ",", "."))
+                Chargement.GyyMl = Convert.ToDouble(Replace(TB_GyyMl.Text, ",", "."))
             Else
-                Chachargement.GyyMl = Convert.ToDouble(Replace(TB_GyyMl.Text, ".", ","))
+                Chargement.GyyMl = Convert.ToDouble(Replace(TB_GyyMl.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try

@@ -92,7 +92,7 @@ Partial Public Class Form1
                 'facteur de redction pour la clasification
                 Dim epsilon As Double = Msdref / (N / (Aire * Profile_choisi.fy * 0.1))
                 'Force critique pour le calcul du coeff critique
-                Dim Ncr As Double = Pi ^ 2 * Profile_choisi.E * Iy * 10 ^ -5 / Poupoutre.Longueur ^ 2
+                Dim Ncr As Double = Pi ^ 2 * Profile_choisi.E * Iy * 10 ^ -5 / Poutre.Longueur ^ 2
                 'Coeff critique
                 Res.R_crGy(pos, combi) = Ncr / N
                 'Maj label et textbox
@@ -107,7 +107,7 @@ Partial Public Class Form1
                 RTB_acGy.SelectedText = "cr,G,y"
                 TB_acGy.Text = Math.Round(Res.R_crGy(pos, combi), 2)
                 'Calcul de l'elancement réduit
-                Res.RHS_lamdbaGy = (Res.RHS_KhiLRel_min(combi) / Res.R_crGy(pos, combi)) ^ 0.5
+                Res.RHS_lambdaGy = (Res.RHS_KhiLRel_min(combi) / Res.R_crGy(pos, combi)) ^ 0.5
                 'Maj label et textbox
                 RTB_glo_rsy.Text = String.Empty
                 RTB_glo_rsy.SelectedText = dico("GLORS")
@@ -117,7 +117,7 @@ Partial Public Class Form1
                 RTB_glo_rsy.SelectionFont = pstfont
                 RTB_glo_rsy.SelectionCharOffset = -3
                 RTB_glo_rsy.SelectedText = "G,y"
-                TB_glo_rsy.Text = Math.Round(Res.RHS_lamdbaGy, 2)
+                TB_glo_rsy.Text = Math.Round(Res.RHS_lambdaGy, 2)
                 'Calcul du Facteur de distribution : on considere que le moment d'un cote est plus important que l'autre
                 Dim Cmy_0 As Single = 1
                 ' End moments alone use the end-moment ratio. Any span load ticked with them gives
@@ -145,15 +145,15 @@ Partial Public Class Form1
                 If Res.RHS_KhiL(pos, combi) <= 1 Then
                     KhiLGy = 1
                 Else
-                    KhiLGy = Min(1 + (Res.RHS_KhiL(pos, combi) - 1) * ksic * Res.RHS_lamdbaGy * Cmy_0, Res.RHS_KhiL(pos, combi))
+                    KhiLGy = Min(1 + (Res.RHS_KhiL(pos, combi) - 1) * ksic * Res.RHS_lambdaGy * Cmy_0, Res.RHS_KhiL(pos, combi))
                 End If
                 'Cas de la verif de la direction des moments phi
                 If (Not (CB_GzzDisLoad.Checked = True Or CB_GzzPointLoad.Checked = True Or CB_GzzEndMoments.Checked = True Or CB_Q1zzDisLoad.Checked = True Or CB_Q1zzPointLoad.Checked = True Or CB_Q1zzEndMoments.Checked = True Or CB_Q2zzDisLoad.Checked = True Or CB_Q2zzPointLoad.Checked = True Or CB_Q2zzEndMoments.Checked = True)) Then
-                    Chachargement.axe_z_unloaded = True
+                    Chargement.axe_z_unloaded = True
                     Dim eta_y As Double = KhiLGy / (1 + epsilon)
-                    Dim lamda_prime_Gy As Double = eta * (Res.RHS_lamdbaGy * (1 + epsilon) ^ 0.5 - 0.2)
-                    Dim a_y As Double = 0.5 * (eta_y * (1 + epsilon * Cmy_0 + lamda_prime_Gy) + Res.RHS_lamdbaGy ^ 2)
-                    Res.RHS_KhiGy = Min(1 / (a_y + (a_y ^ 2 - eta_y * Res.RHS_lamdbaGy ^ 2) ^ 0.5), 1)
+                    Dim lambda_prime_Gy As Double = eta * (Res.RHS_lambdaGy * (1 + epsilon) ^ 0.5 - 0.2)
+                    Dim a_y As Double = 0.5 * (eta_y * (1 + epsilon * Cmy_0 + lambda_prime_Gy) + Res.RHS_lambdaGy ^ 2)
+                    Res.RHS_KhiGy = Min(1 / (a_y + (a_y ^ 2 - eta_y * Res.RHS_lambdaGy ^ 2) ^ 0.5), 1)
                     Res.RHS_KhiG = Res.RHS_KhiGy
                     ' Zero or negative N takes the global factor as 1, overriding the value just
                     ' computed.
@@ -161,11 +161,11 @@ Partial Public Class Form1
                         Res.RHS_KhiGy = 1
                         Res.RHS_KhiG = Res.RHS_KhiGy
                     Else
-                        Res.RHS_KhiGy = Min(1 / (a_y + (a_y ^ 2 - eta_y * Res.RHS_lamdbaGy ^ 2) ^ 0.5), 1)
+                        Res.RHS_KhiGy = Min(1 / (a_y + (a_y ^ 2 - eta_y * Res.RHS_lambdaGy ^ 2) ^ 0.5), 1)
                         Res.RHS_KhiG = Res.RHS_KhiGy
                     End If
                 Else
-                    Chachargement.axe_z_unloaded = False
+                    Chargement.axe_z_unloaded = False
                     'réassigne la valeur de Mz et Mel
                     Dim Mz_max_comb As Double = Math.Abs(Res.efforts(0, combi, 2))
                     For i = 0 To 10
@@ -175,7 +175,7 @@ Partial Public Class Form1
                     ' Same form as epsilon, using the largest Mz and the zz modulus.
                     Dim epsilonz As Double = Mz_max_comb / (Profile_choisi.fy * Mel_yy * 0.001) / (N / (Aire * Profile_choisi.fy * 0.1))
                     'Force critique pour le calcul du coeff critique
-                    Dim NcrZ As Double = Pi ^ 2 * Profile_choisi.E * Iz * 10 ^ -5 / Poupoutre.Longueur ^ 2
+                    Dim NcrZ As Double = Pi ^ 2 * Profile_choisi.E * Iz * 10 ^ -5 / Poutre.Longueur ^ 2
                     'Passé arrondis
                     Dim rcrGz As Double = Math.Round(NcrZ / N, 2)
                     Res.R_crGz(pos, combi) = rcrGz
@@ -188,7 +188,7 @@ Partial Public Class Form1
                     TB_acGz.Visible = True
                     TB_acGz.Text = rcrGz
                     'Calcul de l'elancement réduit
-                    Res.RHS_lamdbaGz = (Res.RHS_KhiLRel_min(combi) / rcrGz) ^ 0.5
+                    Res.RHS_lambdaGz = (Res.RHS_KhiLRel_min(combi) / rcrGz) ^ 0.5
                     'Maj label et textbox
                     RTB_glo_rsz.SelectedText = dico("GLORS")
                     RTB_glo_rsz.SelectionFont = symfo
@@ -197,7 +197,7 @@ Partial Public Class Form1
                     RTB_glo_rsz.SelectionCharOffset = -3
                     RTB_glo_rsz.SelectedText = "G,z"
                     TB_glo_rsz.Visible = True
-                    TB_glo_rsz.Text = Math.Round(Res.RHS_lamdbaGz, 2)
+                    TB_glo_rsz.Text = Math.Round(Res.RHS_lambdaGz, 2)
                     'Calcul du Facteur de distribution : on considere que le moment d'un cote est plus important que l'autre
                     Dim Cmz_0 As Single = 1
                     If (CB_GzzEndMoments.Checked = True Or CB_Q1zzEndMoments.Checked = True Or CB_Q2zzEndMoments.Checked = True) Then
@@ -218,19 +218,19 @@ Partial Public Class Form1
                     If Res.RHS_KhiL(pos, combi) <= 1 Then
                         KhiLGz = 1
                     Else
-                        KhiLGz = Min(1 + (Res.RHS_KhiL(pos, combi) - 1) * ksic * Res.RHS_lamdbaGz * Cmz_0, Res.RHS_KhiL(pos, combi))
+                        KhiLGz = Min(1 + (Res.RHS_KhiL(pos, combi) - 1) * ksic * Res.RHS_lambdaGz * Cmz_0, Res.RHS_KhiL(pos, combi))
                     End If
                     'Calcul des eta pour les cas de devers et déversement
                     Dim eta_y As Double = KhiLGy / (1 + epsilon + epsilonz)
-                    Dim lamda_prime_Gy As Double = eta * (Res.RHS_lamdbaGy * (1 + epsilon + epsilonz) ^ 0.5 - 0.2)
-                    Dim a_y As Double = 0.5 * (eta_y * (1 + epsilonz * Cmz_0 + epsilon * Cmy_0 + lamda_prime_Gy) + Res.RHS_lamdbaGy ^ 2)
-                    Res.RHS_KhiGy = Min(1 / (a_y + (a_y ^ 2 - eta_y * Res.RHS_lamdbaGy ^ 2) ^ 0.5), 1)
+                    Dim lambda_prime_Gy As Double = eta * (Res.RHS_lambdaGy * (1 + epsilon + epsilonz) ^ 0.5 - 0.2)
+                    Dim a_y As Double = 0.5 * (eta_y * (1 + epsilonz * Cmz_0 + epsilon * Cmy_0 + lambda_prime_Gy) + Res.RHS_lambdaGy ^ 2)
+                    Res.RHS_KhiGy = Min(1 / (a_y + (a_y ^ 2 - eta_y * Res.RHS_lambdaGy ^ 2) ^ 0.5), 1)
                     Dim eta_z As Double = KhiLGz / (1 + epsilon + epsilonz)
-                    Dim lamda_prime_Gz As Double = eta * (Res.RHS_lamdbaGz * (1 + epsilon + epsilonz) ^ 0.5 - 0.2)
-                    Dim a_z As Double = 0.5 * (eta_z * (1 + epsilonz * Cmz_0 + epsilon * Cmy_0 + lamda_prime_Gz) + Res.RHS_lamdbaGz ^ 2)
+                    Dim lambda_prime_Gz As Double = eta * (Res.RHS_lambdaGz * (1 + epsilon + epsilonz) ^ 0.5 - 0.2)
+                    Dim a_z As Double = 0.5 * (eta_z * (1 + epsilonz * Cmz_0 + epsilon * Cmy_0 + lambda_prime_Gz) + Res.RHS_lambdaGz ^ 2)
                     ' Unlike the y term, the square-root term here is scaled by (1 + epsilon
                     ' Cmy_0).
-                    Res.RHS_KhiGz = Min(1 / (a_z + (a_z ^ 2 - eta_z * (1 + epsilon * Cmy_0) * Res.RHS_lamdbaGz ^ 2) ^ 0.5), 1)
+                    Res.RHS_KhiGz = Min(1 / (a_z + (a_z ^ 2 - eta_z * (1 + epsilon * Cmy_0) * Res.RHS_lambdaGz ^ 2) ^ 0.5), 1)
                     ' The smaller of the two axis factors governs.
                     Res.RHS_KhiG = Min(Res.RHS_KhiGy, Res.RHS_KhiGz)
                     If Res.efforts(pos, combi, 0) <= 0 Then
@@ -414,7 +414,7 @@ Partial Public Class Form1
                 Dim caract_fiz As Double = Res.caract_fict(combi, 1)                      'Inertie
                 Dim caract_flam As Double = Res.caract_fict(combi, 3)                     'longueur de flambement
                 'Force critique pour le calcul du coeff critique
-                Dim NcrZ As Double = Pi ^ 2 * Profile_choisi.E * Iz * 10 ^ -5 / Poupoutre.Longueur ^ 2
+                Dim NcrZ As Double = Pi ^ 2 * Profile_choisi.E * Iz * 10 ^ -5 / Poutre.Longueur ^ 2
                 'Coeff critique
                 Res.R_crGz(pos, combi) = NcrZ / N
                 'Maj label et textbox

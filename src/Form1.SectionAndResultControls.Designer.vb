@@ -3,8 +3,8 @@ Partial Class Form1
 
     Friend WithEvents TB_Wely As TextBox
     Friend WithEvents TB_Aire As TextBox
-    Friend WithEvents GB_Lenght As GroupBox
-    Friend WithEvents L_LenghtUnit As Label
+    Friend WithEvents GB_Length As GroupBox
+    Friend WithEvents L_LengthUnit As Label
     Friend WithEvents TB_L As TextBox
     Friend WithEvents L_L As Label
     Friend WithEvents L_ExistingProf As Label

@@ -52,7 +52,7 @@ Partial Public Class Form1
 		RB_SHS.Text = dic("SHS")
 		RB_RHS.Text = dic("RHS")
 		L_ExistingProf.Text = dic("EXISTINGPROF")
-		GB_Lenght.Text = dic("LENGTH")
+		GB_Length.Text = dic("LENGTH")
 
 		' Clearing first matters because this sub runs again on each language change, and
 		' SelectedText inserts at the caret instead of replacing the content.
@@ -563,8 +563,8 @@ Partial Public Class Form1
 	Private Sub RB_SOther_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RB_SOther.Click
 		' Opens on every click, even when RB_SOther is already checked. ShowDialog blocks this
 		' form until the dialog closes.
-		Dim AB As New Steel_grade_creator
-		AB.ShowDialog(Me)
+		Dim CreaNuance As New Steel_grade_creator
+		CreaNuance.ShowDialog(Me)
 	End Sub
 	''' <summary>
 	''' Any unchecked state of RB_EN10219 is taken as EN 10210, so Norme only ever holds 10219 or

@@ -11,18 +11,18 @@ Partial Public Class Form1
     ''' <summary>
     ''' Stores the right-hand end moment typed for Gyy. Every numeric handler below follows the same
     ''' steps: request a repaint, parse the text with the decimal separator normalised, store the
-    ''' value in Chachargement, then call Onglet_res_mode_brouillard.
+    ''' value in Chargement, then call Onglet_res_mode_brouillard.
     ''' </summary>
     Private Sub TB_GyyMr_TextChanged(sender As Object, e As EventArgs) Handles TB_GyyMr.TextChanged
         Try
             ' The repaint is requested before the parse, so it is queued even when the text does
             ' not parse. The paint handlers pass the text boxes themselves to Diag_moment, not
-            ' Chachargement, so the diagram follows what is typed.
+            ' Chargement, so the diagram follows what is typed.
             PB_Gyy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GyyMr = Convert.ToDouble(Replace(TB_GyyMr.Text, ",", "."))
+                Chargement.GyyMr = Convert.ToDouble(Replace(TB_GyyMr.Text, ",", "."))
             Else
-                Chachargement.GyyMr = Convert.ToDouble(Replace(TB_GyyMr.Text, ".", ","))
+                Chargement.GyyMr = Convert.ToDouble(Replace(TB_GyyMr.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -43,9 +43,9 @@ Partial Public Class Form1
         Try
             PB_Gzz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GzzDisLoad = Convert.ToDouble(Replace(TB_GzzDisLoad.Text, ",", "."))
+                Chargement.GzzDisLoad = Convert.ToDouble(Replace(TB_GzzDisLoad.Text, ",", "."))
             Else
-                Chachargement.GzzDisLoad = Convert.ToDouble(Replace(TB_GzzDisLoad.Text, ".", ","))
+                Chargement.GzzDisLoad = Convert.ToDouble(Replace(TB_GzzDisLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -56,9 +56,9 @@ Partial Public Class Form1
         Try
             PB_Gzz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GzzPointLoad = Convert.ToDouble(Replace(TB_GzzPointLoad.Text, ",", "."))
+                Chargement.GzzPointLoad = Convert.ToDouble(Replace(TB_GzzPointLoad.Text, ",", "."))
             Else
-                Chachargement.GzzPointLoad = Convert.ToDouble(Replace(TB_GzzPointLoad.Text, ".", ","))
+                Chargement.GzzPointLoad = Convert.ToDouble(Replace(TB_GzzPointLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -69,9 +69,9 @@ Partial Public Class Form1
         Try
             PB_Gzz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GzzMl = Convert.ToDouble(Replace(TB_GzzMl.Text, ",", "."))
+                Chargement.GzzMl = Convert.ToDouble(Replace(TB_GzzMl.Text, ",", "."))
             Else
-                Chachargement.GzzMl = Convert.ToDouble(Replace(TB_GzzMl.Text, ".", ","))
+                Chargement.GzzMl = Convert.ToDouble(Replace(TB_GzzMl.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -82,9 +82,9 @@ Partial Public Class Form1
         Try
             PB_Gzz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.GzzMr = Convert.ToDouble(Replace(TB_GzzMr.Text, ",", "."))
+                Chargement.GzzMr = Convert.ToDouble(Replace(TB_GzzMr.Text, ",", "."))
             Else
-                Chachargement.GzzMr = Convert.ToDouble(Replace(TB_GzzMr.Text, ".", ","))
+                Chargement.GzzMr = Convert.ToDouble(Replace(TB_GzzMr.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -98,17 +98,17 @@ Partial Public Class Form1
     Private Sub TB_Q1AxialEffort_TextChanged(sender As Object, e As EventArgs) Handles TB_Q1AxialEffort.TextChanged
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1AxialEffort = Convert.ToDouble(Replace(TB_Q1AxialEffort.Text, ",", "."))
+                Chargement.Q1AxialEffort = Convert.ToDouble(Replace(TB_Q1AxialEffort.Text, ",", "."))
             Else
-                Chachargement.Q1AxialEffort = Convert.ToDouble(Replace(TB_Q1AxialEffort.Text, ".", ","))
+                Chargement.Q1AxialEffort = Convert.ToDouble(Replace(TB_Q1AxialEffort.Text, ".", ","))
             End If
             ' Sign convention: a negative value is tension ("Traction"), a positive value is
             ' compression, and exactly zero hides the indicator. If the parse fails, the label
             ' keeps its previous text and visibility.
-            If Chachargement.Q1AxialEffort < 0 Then
+            If Chargement.Q1AxialEffort < 0 Then
                 L_Q1IndicN.Text = "Traction"
                 L_Q1IndicN.Visible = True
-            ElseIf Chachargement.Q1AxialEffort > 0 Then
+            ElseIf Chargement.Q1AxialEffort > 0 Then
                 L_Q1IndicN.Text = "Compression"
                 L_Q1IndicN.Visible = True
             Else
@@ -129,7 +129,7 @@ Partial Public Class Form1
         Else
             TB_Q1yyDisLoad.Enabled = False
             ' When the text was not already "0", this assignment raises
-            ' TB_Q1yyDisLoad_TextChanged. That handler stores 0 in Chachargement and redraws
+            ' TB_Q1yyDisLoad_TextChanged. That handler stores 0 in Chargement and redraws
             ' PB_Q1yy, so an unchecked load contributes nothing. "0" parses the same way under
             ' either separator.
             TB_Q1yyDisLoad.Text = CStr(0)
@@ -161,7 +161,7 @@ Partial Public Class Form1
             TB_Q1yyMl.Enabled = False
             TB_Q1yyMr.Enabled = False
             ' Each assignment raises its own TextChanged handler, so Q1yyMl and Q1yyMr are both
-            ' reset in Chachargement and PB_Q1yy is invalidated.
+            ' reset in Chargement and PB_Q1yy is invalidated.
             TB_Q1yyMl.Text = CStr(0)
             TB_Q1yyMr.Text = CStr(0)
         End If
@@ -213,9 +213,9 @@ Partial Public Class Form1
         Try
             PB_Q1yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1yyDisLoad = Convert.ToDouble(Replace(TB_Q1yyDisLoad.Text, ",", "."))
+                Chargement.Q1yyDisLoad = Convert.ToDouble(Replace(TB_Q1yyDisLoad.Text, ",", "."))
             Else
-                Chachargement.Q1yyDisLoad = Convert.ToDouble(Replace(TB_Q1yyDisLoad.Text, ".", ","))
+                Chargement.Q1yyDisLoad = Convert.ToDouble(Replace(TB_Q1yyDisLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -226,9 +226,9 @@ Partial Public Class Form1
         Try
             PB_Q1yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1yyPointLoad = Convert.ToDouble(Replace(TB_Q1yyPointLoad.Text, ",", "."))
+                Chargement.Q1yyPointLoad = Convert.ToDouble(Replace(TB_Q1yyPointLoad.Text, ",", "."))
             Else
-                Chachargement.Q1yyPointLoad = Convert.ToDouble(Replace(TB_Q1yyPointLoad.Text, ".", ","))
+                Chargement.Q1yyPointLoad = Convert.ToDouble(Replace(TB_Q1yyPointLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -239,9 +239,9 @@ Partial Public Class Form1
         Try
             PB_Q1yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1yyMl = Convert.ToDouble(Replace(TB_Q1yyMl.Text, ",", "."))
+                Chargement.Q1yyMl = Convert.ToDouble(Replace(TB_Q1yyMl.Text, ",", "."))
             Else
-                Chachargement.Q1yyMl = Convert.ToDouble(Replace(TB_Q1yyMl.Text, ".", ","))
+                Chargement.Q1yyMl = Convert.ToDouble(Replace(TB_Q1yyMl.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -252,9 +252,9 @@ Partial Public Class Form1
         Try
             PB_Q1yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1yyMr = Convert.ToDouble(Replace(TB_Q1yyMr.Text, ",", "."))
+                Chargement.Q1yyMr = Convert.ToDouble(Replace(TB_Q1yyMr.Text, ",", "."))
             Else
-                Chachargement.Q1yyMr = Convert.ToDouble(Replace(TB_Q1yyMr.Text, ".", ","))
+                Chargement.Q1yyMr = Convert.ToDouble(Replace(TB_Q1yyMr.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -269,9 +269,9 @@ Partial Public Class Form1
         Try
             PB_Q1zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1zzDisLoad = Convert.ToDouble(Replace(TB_Q1zzDisLoad.Text, ",", "."))
+                Chargement.Q1zzDisLoad = Convert.ToDouble(Replace(TB_Q1zzDisLoad.Text, ",", "."))
             Else
-                Chachargement.Q1zzDisLoad = Convert.ToDouble(Replace(TB_Q1zzDisLoad.Text, ".", ","))
+                Chargement.Q1zzDisLoad = Convert.ToDouble(Replace(TB_Q1zzDisLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -282,9 +282,9 @@ Partial Public Class Form1
         Try
             PB_Q1zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1zzPointLoad = Convert.ToDouble(Replace(TB_Q1zzPointLoad.Text, ",", "."))
+                Chargement.Q1zzPointLoad = Convert.ToDouble(Replace(TB_Q1zzPointLoad.Text, ",", "."))
             Else
-                Chachargement.Q1zzPointLoad = Convert.ToDouble(Replace(TB_Q1zzPointLoad.Text, ".", ","))
+                Chargement.Q1zzPointLoad = Convert.ToDouble(Replace(TB_Q1zzPointLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -295,9 +295,9 @@ Partial Public Class Form1
         Try
             PB_Q1zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1zzMl = Convert.ToDouble(Replace(TB_Q1zzMl.Text, ",", "."))
+                Chargement.Q1zzMl = Convert.ToDouble(Replace(TB_Q1zzMl.Text, ",", "."))
             Else
-                Chachargement.Q1zzMl = Convert.ToDouble(Replace(TB_Q1zzMl.Text, ".", ","))
+                Chargement.Q1zzMl = Convert.ToDouble(Replace(TB_Q1zzMl.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -308,9 +308,9 @@ Partial Public Class Form1
         Try
             PB_Q1zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q1zzMr = Convert.ToDouble(Replace(TB_Q1zzMr.Text, ",", "."))
+                Chargement.Q1zzMr = Convert.ToDouble(Replace(TB_Q1zzMr.Text, ",", "."))
             Else
-                Chachargement.Q1zzMr = Convert.ToDouble(Replace(TB_Q1zzMr.Text, ".", ","))
+                Chargement.Q1zzMr = Convert.ToDouble(Replace(TB_Q1zzMr.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -325,16 +325,16 @@ Partial Public Class Form1
 
         Try
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2AxialEffort = Convert.ToDouble(Replace(TB_Q2AxialEffort.Text, ",", "."))
+                Chargement.Q2AxialEffort = Convert.ToDouble(Replace(TB_Q2AxialEffort.Text, ",", "."))
             Else
-                Chachargement.Q2AxialEffort = Convert.ToDouble(Replace(TB_Q2AxialEffort.Text, ".", ","))
+                Chargement.Q2AxialEffort = Convert.ToDouble(Replace(TB_Q2AxialEffort.Text, ".", ","))
             End If
             ' Uses the same sign convention as load case 1: negative shows "Traction", positive
             ' shows "Compression", and zero hides the label.
-            If Chachargement.Q2AxialEffort < 0 Then
+            If Chargement.Q2AxialEffort < 0 Then
                 L_Q2IndicN.Text = "Traction"
                 L_Q2IndicN.Visible = True
-            ElseIf Chachargement.Q2AxialEffort > 0 Then
+            ElseIf Chargement.Q2AxialEffort > 0 Then
                 L_Q2IndicN.Text = "Compression"
                 L_Q2IndicN.Visible = True
             Else
@@ -423,9 +423,9 @@ Partial Public Class Form1
         Try
             PB_Q2yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2yyDisLoad = Convert.ToDouble(Replace(TB_Q2yyDisLoad.Text, ",", "."))
+                Chargement.Q2yyDisLoad = Convert.ToDouble(Replace(TB_Q2yyDisLoad.Text, ",", "."))
             Else
-                Chachargement.Q2yyDisLoad = Convert.ToDouble(Replace(TB_Q2yyDisLoad.Text, ".", ","))
+                Chargement.Q2yyDisLoad = Convert.ToDouble(Replace(TB_Q2yyDisLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -436,9 +436,9 @@ Partial Public Class Form1
         Try
             PB_Q2yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2yyPointLoad = Convert.ToDouble(Replace(TB_Q2yyPointLoad.Text, ",", "."))
+                Chargement.Q2yyPointLoad = Convert.ToDouble(Replace(TB_Q2yyPointLoad.Text, ",", "."))
             Else
-                Chachargement.Q2yyPointLoad = Convert.ToDouble(Replace(TB_Q2yyPointLoad.Text, ".", ","))
+                Chargement.Q2yyPointLoad = Convert.ToDouble(Replace(TB_Q2yyPointLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -449,9 +449,9 @@ Partial Public Class Form1
         Try
             PB_Q2yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2yyMl = Convert.ToDouble(Replace(TB_Q2yyMl.Text, ",", "."))
+                Chargement.Q2yyMl = Convert.ToDouble(Replace(TB_Q2yyMl.Text, ",", "."))
             Else
-                Chachargement.Q2yyMl = Convert.ToDouble(Replace(TB_Q2yyMl.Text, ".", ","))
+                Chargement.Q2yyMl = Convert.ToDouble(Replace(TB_Q2yyMl.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -462,9 +462,9 @@ Partial Public Class Form1
         Try
             PB_Q2yy.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2yyMr = Convert.ToDouble(Replace(TB_Q2yyMr.Text, ",", "."))
+                Chargement.Q2yyMr = Convert.ToDouble(Replace(TB_Q2yyMr.Text, ",", "."))
             Else
-                Chachargement.Q2yyMr = Convert.ToDouble(Replace(TB_Q2yyMr.Text, ".", ","))
+                Chargement.Q2yyMr = Convert.ToDouble(Replace(TB_Q2yyMr.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try
@@ -479,9 +479,9 @@ Partial Public Class Form1
         Try
             PB_Q2zz.Invalidate()
             If MyConst.SEPARATEURDECIMAL = "." Then
-                Chachargement.Q2zzDisLoad = Convert.ToDouble(Replace(TB_Q2zzDisLoad.Text, ",", "."))
+                Chargement.Q2zzDisLoad = Convert.ToDouble(Replace(TB_Q2zzDisLoad.Text, ",", "."))
             Else
-                Chachargement.Q2zzDisLoad = Convert.ToDouble(Replace(TB_Q2zzDisLoad.Text, ".", ","))
+                Chargement.Q2zzDisLoad = Convert.ToDouble(Replace(TB_Q2zzDisLoad.Text, ".", ","))
             End If
         Catch ex As Exception
         End Try

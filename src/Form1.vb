@@ -44,7 +44,7 @@ Partial Public Class Form1
             CB_Combination.Items.Add(i.ToString)
         Next
         For i As Integer = 0 To 10
-            CB_Position.Items.Add("x = " & (i * Poupoutre.Longueur / 10).ToString & " m")
+            CB_Position.Items.Add("x = " & (i * Poutre.Longueur / 10).ToString & " m")
         Next
         For Each c As Control In ControlesResultats()
             c.Visible = True

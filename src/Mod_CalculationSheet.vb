@@ -104,7 +104,7 @@ Module Mod_CalculationSheet
         AddLigneNDC(TABW2 + DIC("STEELGRADE") + " :" + TAB01 + "S" & Profile_choisi.Nuance)
         AddLigneNDC(TABW2 + DIC("EURSTAND") + " :" + TAB01 + "EN " & Profile_choisi.Norme)
         AddLigneNDC(TABW2 + DIC("SECTION") + " :" + TAB01 + Profile_choisi.Section.Nom)
-        AddLigneNDC(TABW2 + DIC("LENGTH") + " :" + TAB01 + "L = " + Poupoutre.Longueur.ToString + " m")
+        AddLigneNDC(TABW2 + DIC("LENGTH") + " :" + TAB01 + "L = " + Poutre.Longueur.ToString + " m")
         SauteLigne()
         AddImageNdC("SECTION", 80, 25, True, "Section", "")
         SauteLigne()
@@ -130,37 +130,37 @@ Module Mod_CalculationSheet
         ' compt counts the lines printed for this action. When every component is zero, the
         ' INDCHAR text is printed instead of an empty block.
         Dim compt As Integer = 0
-        If Chachargement.GAxialEffort <> 0 Then AddLigneNDC(TABW3 + "N =" + TAB02 + Chachargement.GAxialEffort.ToString + " kN") : compt += 1
-        If Chachargement.GyyDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-y\= =" + TAB02 + Chachargement.GyyDisLoad.ToString + " kN/m") : compt += 1
-        If Chachargement.GyyPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-y\= =" + TAB02 + Chachargement.GyyPointLoad.ToString + " kN") : compt += 1
+        If Chargement.GAxialEffort <> 0 Then AddLigneNDC(TABW3 + "N =" + TAB02 + Chargement.GAxialEffort.ToString + " kN") : compt += 1
+        If Chargement.GyyDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-y\= =" + TAB02 + Chargement.GyyDisLoad.ToString + " kN/m") : compt += 1
+        If Chargement.GyyPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-y\= =" + TAB02 + Chargement.GyyPointLoad.ToString + " kN") : compt += 1
         ' The end-moment line is printed if either end is non-zero, and both ends are then shown.
-        If Chachargement.GyyMl <> 0 Or Chachargement.GyyMr <> 0 Then AddLigneNDC(TABW3 + "M\-y,l\= =" + TAB02 + Chachargement.GyyMl.ToString + " kN.m" + TAB03 + "M\-y,r\= =" + TAB04 + Chachargement.GyyMr.ToString + " kN.m") : compt += 1
-        If Chachargement.GzzDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-z\= =" + TAB02 + Chachargement.GzzDisLoad.ToString + " kN/m") : compt += 1
-        If Chachargement.GzzPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-z\= =" + TAB02 + Chachargement.GzzPointLoad.ToString + " kN") : compt += 1
-        If Chachargement.GzzMl <> 0 Or Chachargement.GzzMr <> 0 Then AddLigneNDC(TABW3 + "M\-z,l\= =" + TAB02 + Chachargement.GzzMl.ToString + " kN.m" + TAB03 + "M\-z,r\= =" + TAB04 + Chachargement.GzzMr.ToString + " kN.m") : compt += 1
+        If Chargement.GyyMl <> 0 Or Chargement.GyyMr <> 0 Then AddLigneNDC(TABW3 + "M\-y,l\= =" + TAB02 + Chargement.GyyMl.ToString + " kN.m" + TAB03 + "M\-y,r\= =" + TAB04 + Chargement.GyyMr.ToString + " kN.m") : compt += 1
+        If Chargement.GzzDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-z\= =" + TAB02 + Chargement.GzzDisLoad.ToString + " kN/m") : compt += 1
+        If Chargement.GzzPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-z\= =" + TAB02 + Chargement.GzzPointLoad.ToString + " kN") : compt += 1
+        If Chargement.GzzMl <> 0 Or Chargement.GzzMr <> 0 Then AddLigneNDC(TABW3 + "M\-z,l\= =" + TAB02 + Chargement.GzzMl.ToString + " kN.m" + TAB03 + "M\-z,r\= =" + TAB04 + Chargement.GzzMr.ToString + " kN.m") : compt += 1
         If compt = 0 Then AddLigneNDC(TABW3 + DIC("INDCHAR"))
         AddTitre(3, "Q1")
         compt = 0
         'Suite chargement variable 1
-        If Chachargement.Q1AxialEffort <> 0 Then AddLigneNDC(TABW3 + "N =" + TAB02 + Chachargement.Q1AxialEffort.ToString + " kN") : compt += 1
-        If Chachargement.Q1yyDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-y\= =" + TAB02 + Chachargement.Q1yyDisLoad.ToString + " kN/m") : compt += 1
-        If Chachargement.Q1yyPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-y\= =" + TAB02 + Chachargement.Q1yyPointLoad.ToString + " kN") : compt += 1
-        If Chachargement.Q1yyMl <> 0 Or Chachargement.Q1yyMr <> 0 Then AddLigneNDC(TABW3 + "M\-y,l\= =" + TAB02 + Chachargement.Q1yyMl.ToString + " kN.m" + TAB03 + "M\-y,r\= =" + TAB04 + Chachargement.Q1yyMr.ToString + " kN.m") : compt += 1
-        If Chachargement.Q1zzDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-z\= =" + TAB02 + Chachargement.Q1zzDisLoad.ToString + " kN/m") : compt += 1
-        If Chachargement.Q1zzPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-z\= =" + TAB02 + Chachargement.Q1zzPointLoad.ToString + " kN") : compt += 1
-        If Chachargement.Q1zzMl <> 0 Or Chachargement.Q1zzMr <> 0 Then AddLigneNDC(TABW3 + "M\-z,l\= =" + TAB02 + Chachargement.Q1zzMl.ToString + " kN.m" + TAB03 + "M\-z,r\= =" + TAB04 + Chachargement.Q1zzMr.ToString + " kN.m") : compt += 1
+        If Chargement.Q1AxialEffort <> 0 Then AddLigneNDC(TABW3 + "N =" + TAB02 + Chargement.Q1AxialEffort.ToString + " kN") : compt += 1
+        If Chargement.Q1yyDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-y\= =" + TAB02 + Chargement.Q1yyDisLoad.ToString + " kN/m") : compt += 1
+        If Chargement.Q1yyPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-y\= =" + TAB02 + Chargement.Q1yyPointLoad.ToString + " kN") : compt += 1
+        If Chargement.Q1yyMl <> 0 Or Chargement.Q1yyMr <> 0 Then AddLigneNDC(TABW3 + "M\-y,l\= =" + TAB02 + Chargement.Q1yyMl.ToString + " kN.m" + TAB03 + "M\-y,r\= =" + TAB04 + Chargement.Q1yyMr.ToString + " kN.m") : compt += 1
+        If Chargement.Q1zzDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-z\= =" + TAB02 + Chargement.Q1zzDisLoad.ToString + " kN/m") : compt += 1
+        If Chargement.Q1zzPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-z\= =" + TAB02 + Chargement.Q1zzPointLoad.ToString + " kN") : compt += 1
+        If Chargement.Q1zzMl <> 0 Or Chargement.Q1zzMr <> 0 Then AddLigneNDC(TABW3 + "M\-z,l\= =" + TAB02 + Chargement.Q1zzMl.ToString + " kN.m" + TAB03 + "M\-z,r\= =" + TAB04 + Chargement.Q1zzMr.ToString + " kN.m") : compt += 1
         If compt = 0 Then AddLigneNDC(TABW3 + DIC("INDCHAR"))
 
         AddTitre(3, "Q2")
         compt = 0
         'Suite chargement variable 2
-        If Chachargement.Q2AxialEffort <> 0 Then AddLigneNDC(TABW3 + "N =" + TAB02 + Chachargement.Q2AxialEffort.ToString + " kN") : compt += 1
-        If Chachargement.Q2yyDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-y\= =" + TAB02 + Chachargement.Q2yyDisLoad.ToString + " kN/m") : compt += 1
-        If Chachargement.Q2yyPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-y\= =" + TAB02 + Chachargement.Q2yyPointLoad.ToString + " kN") : compt += 1
-        If Chachargement.Q2yyMl <> 0 Or Chachargement.Q2yyMr <> 0 Then AddLigneNDC(TABW3 + "M\-y,l\= =" + TAB02 + Chachargement.Q2yyMl.ToString + " kN.m" + TAB03 + "M\-y,r\= =" + TAB04 + Chachargement.Q2yyMr.ToString + " kN.m") : compt += 1
-        If Chachargement.Q2zzDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-z\= =" + TAB02 + Chachargement.Q2zzDisLoad.ToString + " kN/m") : compt += 1
-        If Chachargement.Q2zzPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-z\= =" + TAB02 + Chachargement.Q2zzPointLoad.ToString + " kN") : compt += 1
-        If Chachargement.Q2zzMl <> 0 Or Chachargement.Q2zzMr <> 0 Then AddLigneNDC(TABW3 + "M\-z,l\= =" + TAB02 + Chachargement.Q2zzMl.ToString + " kN.m" + TAB03 + "M\-z,r\= =" + TAB04 + Chachargement.Q2zzMr.ToString + " kN.m") : compt += 1
+        If Chargement.Q2AxialEffort <> 0 Then AddLigneNDC(TABW3 + "N =" + TAB02 + Chargement.Q2AxialEffort.ToString + " kN") : compt += 1
+        If Chargement.Q2yyDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-y\= =" + TAB02 + Chargement.Q2yyDisLoad.ToString + " kN/m") : compt += 1
+        If Chargement.Q2yyPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-y\= =" + TAB02 + Chargement.Q2yyPointLoad.ToString + " kN") : compt += 1
+        If Chargement.Q2yyMl <> 0 Or Chargement.Q2yyMr <> 0 Then AddLigneNDC(TABW3 + "M\-y,l\= =" + TAB02 + Chargement.Q2yyMl.ToString + " kN.m" + TAB03 + "M\-y,r\= =" + TAB04 + Chargement.Q2yyMr.ToString + " kN.m") : compt += 1
+        If Chargement.Q2zzDisLoad <> 0 Then AddLigneNDC(TABW3 + "p\-z\= =" + TAB02 + Chargement.Q2zzDisLoad.ToString + " kN/m") : compt += 1
+        If Chargement.Q2zzPointLoad <> 0 Then AddLigneNDC(TABW3 + "F\-z\= =" + TAB02 + Chargement.Q2zzPointLoad.ToString + " kN") : compt += 1
+        If Chargement.Q2zzMl <> 0 Or Chargement.Q2zzMr <> 0 Then AddLigneNDC(TABW3 + "M\-z,l\= =" + TAB02 + Chargement.Q2zzMl.ToString + " kN.m" + TAB03 + "M\-z,r\= =" + TAB04 + Chargement.Q2zzMr.ToString + " kN.m") : compt += 1
         If compt = 0 Then AddLigneNDC(TABW3 + DIC("INDCHAR"))
         SauteLigne()
         SauteLigne()
@@ -173,59 +173,59 @@ Module Mod_CalculationSheet
         ' unloaded action is dropped from the text. Any other index prints no combination line.
         Select Case Res.comb_def
             Case 0
-                If Chachargement.Q2_unloaded Then
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G")
+                If Chargement.Q2_unloaded Then
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G + " + Poupoutre.GammaQ.ToString + "Q\-1\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G + " + Poutre.GammaQ.ToString + "Q\-1\=")
                     End If
                 Else
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G + " + (Poupoutre.GammaQ * Poupoutre.Psi02).ToString + "Q\-2\=")
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G + " + (Poutre.GammaQ * Poutre.Psi02).ToString + "Q\-2\=")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G + " + Poupoutre.GammaQ.ToString + "Q\-1\= + " + (Poupoutre.GammaQ * Poupoutre.Psi02).ToString + "Q\-2\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G + " + Poutre.GammaQ.ToString + "Q\-1\= + " + (Poutre.GammaQ * Poutre.Psi02).ToString + "Q\-2\=")
                     End If
                 End If
             Case 1
-                If Chachargement.Q2_unloaded Then
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G")
+                If Chargement.Q2_unloaded Then
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G + " + (Poupoutre.GammaQ * Poupoutre.Psi01).ToString + "Q\-1\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G + " + (Poutre.GammaQ * Poutre.Psi01).ToString + "Q\-1\=")
                     End If
                 Else
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G + " + Poupoutre.GammaQ.ToString + "Q\-2\=")
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G + " + Poutre.GammaQ.ToString + "Q\-2\=")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGsup.ToString + "G + " + (Poupoutre.GammaQ * Poupoutre.Psi01).ToString + "Q\-1\= + " + Poupoutre.GammaQ.ToString + "Q\-2\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGsup.ToString + "G + " + (Poutre.GammaQ * Poutre.Psi01).ToString + "Q\-1\= + " + Poutre.GammaQ.ToString + "Q\-2\=")
                     End If
                 End If
             Case 2
-                If Chachargement.Q2_unloaded Then
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G")
+                If Chargement.Q2_unloaded Then
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G + " + Poupoutre.GammaQ.ToString + "Q\-1\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G + " + Poutre.GammaQ.ToString + "Q\-1\=")
                     End If
                 Else
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G + " + (Poupoutre.GammaQ * Poupoutre.Psi02).ToString + "Q\-2\=")
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G + " + (Poutre.GammaQ * Poutre.Psi02).ToString + "Q\-2\=")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G + " + Poupoutre.GammaQ.ToString + "Q\-1\= + " + (Poupoutre.GammaQ * Poupoutre.Psi02).ToString + "Q\-2\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G + " + Poutre.GammaQ.ToString + "Q\-1\= + " + (Poutre.GammaQ * Poutre.Psi02).ToString + "Q\-2\=")
                     End If
                 End If
             Case 3
-                If Chachargement.Q2_unloaded Then
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G")
+                If Chargement.Q2_unloaded Then
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G + " + (Poupoutre.GammaQ * Poupoutre.Psi01).ToString + "Q\-1\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G + " + (Poutre.GammaQ * Poutre.Psi01).ToString + "Q\-1\=")
                     End If
                 Else
-                    If Chachargement.Q1_unloaded Then
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G + " + Poupoutre.GammaQ.ToString + "Q\-2\=")
+                    If Chargement.Q1_unloaded Then
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G + " + Poutre.GammaQ.ToString + "Q\-2\=")
                     Else
-                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poupoutre.GammaGinf.ToString + "G + " + (Poupoutre.GammaQ * Poupoutre.Psi01).ToString + "Q\-1\= + " + Poupoutre.GammaQ.ToString + "Q\-2\=")
+                        AddLigneNDC(DIC("EFDEFINF") + " " + (Res.comb_def + 1).ToString + " ; " + Poutre.GammaGinf.ToString + "G + " + (Poutre.GammaQ * Poutre.Psi01).ToString + "Q\-1\= + " + Poutre.GammaQ.ToString + "Q\-2\=")
                     End If
                 End If
         End Select
@@ -241,7 +241,7 @@ Module Mod_CalculationSheet
         AddLigneNDC(TABW2 + "- " + DIC("COMBINATION") + " : " + (Res.comb_def + 1).ToString)
         ' pos_def indexes the eleven check points at tenths of the length, the same as the columns
         ' of the forces table. For example, pos_def = 3 with L = 6 m gives x = 1.8 m.
-        AddLigneNDC(TABW2 + "- x = " + (Res.pos_def * Poupoutre.Longueur / 10).ToString + " m")
+        AddLigneNDC(TABW2 + "- x = " + (Res.pos_def * Poutre.Longueur / 10).ToString + " m")
         SauteLigne()
         AddLigneNDC(TABW2 + DIC("AP") + " : R\-pl\= =" + TAB01 + Math.Round(Res.alpha_pla(Res.pos_def, Res.comb_def), 2).ToString)
         AddLigneNDC(TABW2 + DIC("AE") + " : R\-el\= =" + TAB01 + Math.Round(Res.alpha_ela(Res.pos_def, Res.comb_def), 2).ToString)
@@ -265,11 +265,11 @@ Module Mod_CalculationSheet
         ' lines, but χG is still printed below.
         If Profile_choisi.HS = "Rectangular" Or Profile_choisi.HS = "Square" Then
             AddLigneNDC(TABW2 + DIC("AC") + " : R\-cr,G,y\= =" + TAB01 + Math.Round(Res.R_crGy(Res.pos_def, Res.comb_def), 2).ToString)
-            AddLigneNDC(TABW2 + DIC("GLORS") + " \Sl\s\-G,y\= =" + TAB01 + Math.Round(Res.RHS_lamdbaGy, 2).ToString)
+            AddLigneNDC(TABW2 + DIC("GLORS") + " \Sl\s\-G,y\= =" + TAB01 + Math.Round(Res.RHS_lambdaGy, 2).ToString)
             ' The z-axis global check is listed only when the z axis carries load.
-            If Not Chachargement.axe_z_unloaded Then
+            If Not Chargement.axe_z_unloaded Then
                 AddLigneNDC(TABW2 + DIC("AC") + " : R\-cr,G,z\= =" + TAB01 + Math.Round(Res.R_crGz(Res.pos_def, Res.comb_def), 2).ToString)
-                AddLigneNDC(TABW2 + DIC("GLORS") + " \Sl\s\-G,z\= =" + TAB01 + Math.Round(Res.RHS_lamdbaGz, 2).ToString)
+                AddLigneNDC(TABW2 + DIC("GLORS") + " \Sl\s\-G,z\= =" + TAB01 + Math.Round(Res.RHS_lambdaGz, 2).ToString)
             End If
         ElseIf Profile_choisi.HS = "Elliptic" Or Profile_choisi.HS = "Circular" Then
             AddLigneNDC(TABW2 + DIC("AC") + " : R\-cr,G\= =" + TAB01 + Math.Round(Res.R_crGz(Res.pos_def, Res.comb_def), 2).ToString)
@@ -322,23 +322,23 @@ Module Mod_CalculationSheet
 
         InitialiseLigne(6, HLIGNE)
         AddCellule(TzLargeurs(0), Bordures.Aucun, PositionTexteInCell.Gauche, "\Sg\s\-G,sup\= =")
-        AddCellule(TzLargeurs(1), Bordures.Droite, PositionTexteInCell.Gauche, Poupoutre.GammaGsup)
+        AddCellule(TzLargeurs(1), Bordures.Droite, PositionTexteInCell.Gauche, Poutre.GammaGsup)
         AddCellule(TzLargeurs(2), Bordures.Aucun, PositionTexteInCell.Gauche, "\Sy\s\-0,1\= =")
-        AddCellule(TzLargeurs(3), Bordures.Droite, PositionTexteInCell.Gauche, Poupoutre.Psi01)
+        AddCellule(TzLargeurs(3), Bordures.Droite, PositionTexteInCell.Gauche, Poutre.Psi01)
         AddCellule(TzLargeurs(4), Bordures.Aucun, PositionTexteInCell.Gauche, "\Sg\s\-M0\= =")
-        AddCellule(TzLargeurs(5), Bordures.Aucun, PositionTexteInCell.Gauche, Poupoutre.GammaM0)
+        AddCellule(TzLargeurs(5), Bordures.Aucun, PositionTexteInCell.Gauche, Poutre.GammaM0)
 
         InitialiseLigne(6, HLIGNE)
         AddCellule(TzLargeurs(0), Bordures.Aucun, PositionTexteInCell.Gauche, "\Sg\s\-G,inf\= =")
-        AddCellule(TzLargeurs(1), Bordures.Droite, PositionTexteInCell.Gauche, Poupoutre.GammaGinf)
+        AddCellule(TzLargeurs(1), Bordures.Droite, PositionTexteInCell.Gauche, Poutre.GammaGinf)
         AddCellule(TzLargeurs(2), Bordures.Aucun, PositionTexteInCell.Gauche, "\Sy\s\-0,2\= =")
-        AddCellule(TzLargeurs(3), Bordures.Droite, PositionTexteInCell.Gauche, Poupoutre.Psi02)
+        AddCellule(TzLargeurs(3), Bordures.Droite, PositionTexteInCell.Gauche, Poutre.Psi02)
         AddCellule(TzLargeurs(4), Bordures.Aucun, PositionTexteInCell.Gauche, "\Sg\s\-M1\= =")
-        AddCellule(TzLargeurs(5), Bordures.Aucun, PositionTexteInCell.Gauche, Poupoutre.GammaM1)
+        AddCellule(TzLargeurs(5), Bordures.Aucun, PositionTexteInCell.Gauche, Poutre.GammaM1)
 
         InitialiseLigne(6, HLIGNE)
         AddCellule(TzLargeurs(0), Bordures.Aucun, PositionTexteInCell.Gauche, "\Sg\s\-Q\= =")
-        AddCellule(TzLargeurs(1), Bordures.Droite, PositionTexteInCell.Gauche, Poupoutre.GammaQ)
+        AddCellule(TzLargeurs(1), Bordures.Droite, PositionTexteInCell.Gauche, Poutre.GammaQ)
         AddCellule(TzLargeurs(2), Bordures.Aucun, PositionTexteInCell.Gauche, "")
         AddCellule(TzLargeurs(3), Bordures.Droite, PositionTexteInCell.Gauche, "")
         AddCellule(TzLargeurs(4), Bordures.Aucun, PositionTexteInCell.Gauche, "")
@@ -364,7 +364,7 @@ Module Mod_CalculationSheet
         ' There are exactly 11 points (j = 0..10) at x = j·L/10. The first index of Res.efforts
         ' must cover 0..10.
         For j As Integer = 0 To 10
-            AddCellule(TzLargeurs(j + 1), 15, PositionTexteInCell.Centre, (j * Poupoutre.Longueur / 10).ToString)
+            AddCellule(TzLargeurs(j + 1), 15, PositionTexteInCell.Centre, (j * Poutre.Longueur / 10).ToString)
 
         Next
 
@@ -376,7 +376,7 @@ Module Mod_CalculationSheet
 
         ' The N row is always printed. The My and Mz rows appear only for loaded axes, so the
         ' table has 2 to 4 rows.
-        If Not Chachargement.axe_y_unloaded Then
+        If Not Chargement.axe_y_unloaded Then
             InitialiseLigne(12, HLIGNE)
             AddCellule(TzLargeurs(0), 15, PositionTexteInCell.Centre, "M\-y\= (kN.m)")
             For j As Integer = 0 To 10
@@ -384,7 +384,7 @@ Module Mod_CalculationSheet
             Next
         End If
 
-        If Not Chachargement.axe_z_unloaded Then
+        If Not Chargement.axe_z_unloaded Then
             InitialiseLigne(12, HLIGNE)
             AddCellule(TzLargeurs(0), 15, PositionTexteInCell.Centre, "M\-z\= (kN.m)")
             For j As Integer = 0 To 10

@@ -6,8 +6,8 @@ Module Mod_Declaration
     ''' fields.
     ''' </summary>
     Public Profile_choisi As New Cla_Profile
-    Public Poupoutre As New Cla_Poutre
-    Public Chachargement As New Cla_Chargement
+    Public Poutre As New Cla_Poutre
+    Public Chargement As New Cla_Chargement
     Public Parametres_calcul As New Cla_ParamCalcul
     Public Res As New Cla_Resultats
     ''' <summary>

@@ -1365,8 +1365,8 @@ Module Mod_Graphiques
                             If valueG < valueCorG Then valueCorG = valueG
                             ' Positive stresses shade from pale red to full red (255, v, v). The
                             ' lowest v seen is kept in valueCorG for the legend.
-                            Dim coleur As Color = Color.FromArgb(255, valueG, valueG)
-                            ColorE.Color = coleur
+                            Dim couleur As Color = Color.FromArgb(255, valueG, valueG)
+                            ColorE.Color = couleur
                             'trace de l'arc élémentaire
                             Trace_arc(X_el, Y_el, angle, dy_el, dx_el, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
 
@@ -1385,8 +1385,8 @@ Module Mod_Graphiques
                             Dim valueB As Integer = Math.Round(num_div * adjustment * (1 - deltaCoef) / (num_div - 1))
                             If valueB < valueCorB Then valueCorB = valueB
                             ' Negative stresses shade toward full blue (v, v, 255).
-                            Dim coleur As Color = Color.FromArgb(valueB, valueB, 255)
-                            ColorE.Color = coleur
+                            Dim couleur As Color = Color.FromArgb(valueB, valueB, 255)
+                            ColorE.Color = couleur
                             'trace de l'arc élémentaire
                             Trace_arc(X_el, Y_el, angle, dy_el, dx_el, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
 
@@ -1486,8 +1486,8 @@ Module Mod_Graphiques
                                 deltaCoef = Math.Min(deltaCoef, 1)
                                 Dim valueG As Integer = Math.Round(num_div * adjust * (1 - deltaCoef) / (num_div - 1))
                                 If valueG < valueCorG Then valueCorG = valueG
-                                Dim coleur As Color = Color.FromArgb(255, valueG, valueG)
-                                ColorE.Color = coleur
+                                Dim couleur As Color = Color.FromArgb(255, valueG, valueG)
+                                ColorE.Color = couleur
                                 Trace_rectangle(X_el, Y_el, x_reg_pl, y_reg_pl, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                                 'valueCorG est utilisé pour la légende
 
@@ -1503,8 +1503,8 @@ Module Mod_Graphiques
                                 deltaCoef = Math.Min(deltaCoef, 1)
                                 Dim valueB As Integer = Math.Round(num_div * adjust * (1 - deltaCoef) / (num_div - 1))
                                 If valueB < valueCorB Then valueCorB = valueB
-                                Dim coleur As Color = Color.FromArgb(valueB, valueB, 255)
-                                ColorE.Color = coleur
+                                Dim couleur As Color = Color.FromArgb(valueB, valueB, 255)
+                                ColorE.Color = couleur
                                 Trace_rectangle(X_el, Y_el, x_reg_pl, y_reg_pl, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                                 'valueCorB est utilisé pour la légende
 
@@ -1526,8 +1526,8 @@ Module Mod_Graphiques
                                 deltaCoef = Math.Min(deltaCoef, 1)
                                 Dim valueG As Integer = Math.Round(num_div * adjust * (1 - deltaCoef) / (num_div - 1))
                                 If valueG < valueCorG Then valueCorG = valueG
-                                Dim coleur As Color = Color.FromArgb(255, valueG, valueG)
-                                ColorE.Color = coleur
+                                Dim couleur As Color = Color.FromArgb(255, valueG, valueG)
+                                ColorE.Color = couleur
                                 Trace_rectangle(X_el, Y_el, x_reg_pl, y_reg_pl, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                                 'valueCorG est utilisé pour la légende
 
@@ -1543,8 +1543,8 @@ Module Mod_Graphiques
                                 deltaCoef = Math.Min(deltaCoef, 1)
                                 Dim valueB As Integer = Math.Round(num_div * adjust * (1 - deltaCoef) / (num_div - 1))
                                 If valueB < valueCorB Then valueCorB = valueB
-                                Dim coleur As Color = Color.FromArgb(valueB, valueB, 255)
-                                ColorE.Color = coleur
+                                Dim couleur As Color = Color.FromArgb(valueB, valueB, 255)
+                                ColorE.Color = couleur
                                 Trace_rectangle(X_el, Y_el, x_reg_pl, y_reg_pl, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                                 'valueCorB est utilisé pour la légende
 
@@ -1567,8 +1567,8 @@ Module Mod_Graphiques
                                 deltaCoef = Math.Min(deltaCoef, 1)
                                 Dim valueG As Integer = Math.Round(num_div * adjust * (1 - deltaCoef) / (num_div - 1))
                                 If valueG < valueCorG Then valueCorG = valueG
-                                Dim coleur As Color = Color.FromArgb(255, valueG, valueG)
-                                ColorE.Color = coleur
+                                Dim couleur As Color = Color.FromArgb(255, valueG, valueG)
+                                ColorE.Color = couleur
                                 Trace_rectangle(X_el, Y_el, x_reg_pl, y_reg_pl, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                                 'valueCorG est utilisé pour la légende
 
@@ -1584,8 +1584,8 @@ Module Mod_Graphiques
                                 deltaCoef = Math.Min(deltaCoef, 1)
                                 Dim valueB As Integer = Math.Round(num_div * adjust * (1 - deltaCoef) / (num_div - 1))
                                 If valueB < valueCorB Then valueCorB = valueB
-                                Dim coleur As Color = Color.FromArgb(valueB, valueB, 255)
-                                ColorE.Color = coleur
+                                Dim couleur As Color = Color.FromArgb(valueB, valueB, 255)
+                                ColorE.Color = couleur
                                 Trace_rectangle(X_el, Y_el, x_reg_pl, y_reg_pl, ColorE, hauteur_PB, largeur_PB, Mygraphics, XLEFT, YTOP)
                                 'valueCorB est utilisé pour la légende
 

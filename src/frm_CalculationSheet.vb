@@ -47,7 +47,7 @@ Public Class frm_CalculationSheet
 
     End Sub
 
-    Private Sub InitaliseWindow()
+    Private Sub InitialiseWindow()
         '=========================
         'Initialisation fenetre 
         '=========================
@@ -101,9 +101,9 @@ Public Class frm_CalculationSheet
         ScrollNDC.SmallChange = ScrollNDC.LargeChange / 2
     End Sub
     Private Sub frm_CalculationSheet_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' The option labels filled here are used by InitaliseWindow, so this order is required.
+        ' The option labels filled here are used by InitialiseWindow, so this order is required.
         GestionLangue()
-        InitaliseWindow()
+        InitialiseWindow()
     End Sub
     Private Sub ActiveSummary()
         Dim tabtitre() As String

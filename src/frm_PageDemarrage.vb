@@ -48,7 +48,7 @@ Public Class frm_PageDemarrage
         Path_WorkRep = path_appdata & "\" & "HLS\HLS " & Version
         ' The English handler is called directly, so English is the default language and its texts
         ' are filled in at every start.
-        EnglishToolStripMenuItem_Click(sender, e)
+        EnglishTSM_Click(sender, e)
     End Sub
 
     ''' <summary>
@@ -100,9 +100,9 @@ Public Class frm_PageDemarrage
     ''' Accepting opens the main screen first, then closes this one.
     ''' </summary>
     Private Sub B_dem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_dem.Click
-        Dim FormWelcome As Form1 = New Form1()
+        Dim FormMain As Form1 = New Form1()
 
-        FormWelcome.Show()
+        FormMain.Show()
         Me.Close()
     End Sub
 
@@ -119,7 +119,7 @@ Public Class frm_PageDemarrage
         End Try
     End Sub
 
-    Private Sub EnglishToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnglishTSM.Click
+    Private Sub EnglishTSM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnglishTSM.Click
         Langue = "ENGLISH"
         ' CheckOnClick would untick an item clicked a second time. Setting both states here keeps
         ' exactly one language ticked, like radio items.

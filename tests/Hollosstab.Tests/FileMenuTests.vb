@@ -64,14 +64,14 @@ Public Class FileMenuTests
         Assert.True(g.RB_RHS.Checked)
         Assert.Equal("CFRHS 200x100x8", g.LB_Profile.SelectedItem)
         Assert.Equal(Math.Round(AireRHS(200, 100, 8, 12, 20), 2).ToString, g.TB_Aire.Text)
-        Assert.Equal((7.5, 1.5), (Poupoutre.Longueur, Poupoutre.GammaGsup))
+        Assert.Equal((7.5, 1.5), (Poutre.Longueur, Poutre.GammaGsup))
         Assert.Equal("80", g.TB_GAxialEffort.Text)
         Assert.True(g.CB_GzzPointLoad.Checked)
-        Assert.Equal(12.0, Chachargement.GzzPointLoad)
+        Assert.Equal(12.0, Chargement.GzzPointLoad)
         Assert.True(g.CB_Q2yyEndMoments.Checked)
-        Assert.Equal(-6.0, Chachargement.Q2yyMr)
+        Assert.Equal(-6.0, Chargement.Q2yyMr)
         Assert.False(g.CB_GyyDisLoad.Checked)
-        Assert.Equal(0.0, Chachargement.GyyDisLoad)
+        Assert.Equal(0.0, Chargement.GyyDisLoad)
         g.Close()
     End Sub
 
@@ -138,7 +138,7 @@ Public Class FileMenuTests
         Assert.True(f.RB_EN10210.Checked)
         Assert.True(f.RB_CHS.Checked)
         Assert.Equal(1, f.LB_Profile.SelectedIndex)
-        Assert.Equal((0.0, 1.5, 0.0), (Poupoutre.Longueur, Poupoutre.GammaQ, Chachargement.GyyDisLoad))
+        Assert.Equal((0.0, 1.5, 0.0), (Poutre.Longueur, Poutre.GammaQ, Chargement.GyyDisLoad))
         Assert.False(f.CB_GyyDisLoad.Checked)
         f.Close()
     End Sub

@@ -140,7 +140,7 @@ Public Class InputTests
         Type(f.TB_GammaM0, "1,05")
         Type(f.TB_GammaM1, "1.15")
         Assert.Equal({6.5, 1.4, 1.1, 1.6, 1.2, 1.3, 1.05, 1.15},
-                     {Poupoutre.Longueur, Poupoutre.GammaGsup, Poupoutre.GammaGinf, Poupoutre.GammaQ, Poupoutre.Psi01, Poupoutre.Psi02, Poupoutre.GammaM0, Poupoutre.GammaM1})
+                     {Poutre.Longueur, Poutre.GammaGsup, Poutre.GammaGinf, Poutre.GammaQ, Poutre.Psi01, Poutre.Psi02, Poutre.GammaM0, Poutre.GammaM1})
         f.Close()
     End Sub
 
@@ -153,7 +153,7 @@ Public Class InputTests
         Assert.Equal("Traction", f.L_Q2IndicN.Text)
         Type(f.TB_Q2AxialEffort, "20")
         Assert.Equal("Compression", f.L_Q2IndicN.Text)
-        Assert.Equal(20.0, Chachargement.Q2AxialEffort)
+        Assert.Equal(20.0, Chargement.Q2AxialEffort)
         Assert.False(f.TB_Q2zzPointLoad.Enabled)
         f.CB_Q2zzPointLoad.Checked = True
         Assert.True(f.TB_Q2zzPointLoad.Enabled)
@@ -161,16 +161,16 @@ Public Class InputTests
         f.CB_Q2zzEndMoments.Checked = True
         Type(f.TB_Q2zzMl, "3")
         Type(f.TB_Q2zzMr, "-4")
-        Assert.Equal({12.0, 3.0, -4.0}, {Chachargement.Q2zzPointLoad, Chachargement.Q2zzMl, Chachargement.Q2zzMr})
+        Assert.Equal({12.0, 3.0, -4.0}, {Chargement.Q2zzPointLoad, Chargement.Q2zzMl, Chargement.Q2zzMr})
         Using bmp = Snapshot(f.PB_Q2zz)
             Dim red = Pixels(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height), 2).Count(Function(p) p.R > 200 AndAlso p.G < 80 AndAlso p.B < 80)
             Assert.True(red > 10, "red pixels: " & red)
         End Using
         f.CB_Q2zzPointLoad.Checked = False
         Assert.Equal("0", f.TB_Q2zzPointLoad.Text)
-        Assert.Equal(0.0, Chachargement.Q2zzPointLoad)
+        Assert.Equal(0.0, Chargement.Q2zzPointLoad)
         f.CB_Q2zzEndMoments.Checked = False
-        Assert.Equal(0.0, Chachargement.Q2zzMr)
+        Assert.Equal(0.0, Chargement.Q2zzMr)
         f.Close()
     End Sub
 
@@ -228,7 +228,7 @@ Public Class RulesTests
     <Fact>
     Public Sub MomentAlongTheMemberForEachLoadShape()
         Dim f = OpenMain()
-        Poupoutre.Longueur = 4
+        Poutre.Longueur = 4
         ' Distributed load: p L^2 / 8 at midspan, 0 at the ends.
         Assert.Equal(4.0, CDbl(f.Moment_selon_x(0.5, 2, 0, 0, 0)), 9)
         Assert.Equal(0.0, CDbl(f.Moment_selon_x(1, 2, 0, 0, 0)), 6)

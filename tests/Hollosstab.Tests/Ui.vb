@@ -8,7 +8,7 @@ Module Ui
 
     Function OpenMain(Optional french As Boolean = False) As Form1
         ' Each test starts as a new run of the program would.
-        Chachargement = New Cla_Chargement
+        Chargement = New Cla_Chargement
         Parametres_calcul = New Cla_ParamCalcul
         Nom_fichier = Nothing
         Dim page As New frm_PageDemarrage
