@@ -55,7 +55,7 @@ Partial Public Class Form1
                 For j03 As Integer = 0 To 3
                     ' A pair whose three efforts are all zero never goes to the solver. It gets -1
                     ' instead, so the line count in the output file stays at 44.
-                    If Not (Res.efforts(i, j03, 0) = 0 And Res.efforts(i, j03, 1) = 0 And Res.efforts(i, j03, 2) = 0) Then
+                    If Not (Res.efforts(i, j03, Position.AXIAL) = 0 And Res.efforts(i, j03, Position.MOMENT_Y) = 0 And Res.efforts(i, j03, Position.MOMENT_Z) = 0) Then
 
                         'Ecriture du adonnees dans Input.txt
                         Using swb As New StreamWriter("Input.txt", False, System.Text.Encoding.Default)
@@ -69,7 +69,7 @@ Partial Public Class Form1
                             ' For example, 12.5 is read as 12.5e-4.
                             swb.WriteLine(Replace(AireRHS(Profile_choisi.Section.Hauteur, Profile_choisi.Section.Largeur, Profile_choisi.Section.Epaisseur, Profile_choisi.Section.Rayon_int, Profile_choisi.Section.Rayon_out), ",", ".", 1, -1, CompareMethod.Binary) & "e-4 " & Replace(Inertie_yyRHS(Profile_choisi.Section.Hauteur, Profile_choisi.Section.Largeur, Profile_choisi.Section.Epaisseur, Profile_choisi.Section.Rayon_int, Profile_choisi.Section.Rayon_out), ",", ".", 1, -1, CompareMethod.Binary) & "e-8 " & Replace(Inertie_zzRHS(Profile_choisi.Section.Hauteur, Profile_choisi.Section.Largeur, Profile_choisi.Section.Epaisseur, Profile_choisi.Section.Rayon_int, Profile_choisi.Section.Rayon_out), ",", ".", 1, -1, CompareMethod.Binary) & "e-8")
                             swb.WriteLine(Parametres_calcul.Young_modulus & " " & Replace(Parametres_calcul.Poisson_ratio, ",", ".", 1, -1, CompareMethod.Binary))
-                            swb.WriteLine(Replace(Res.efforts(i, j03, 0), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, 1), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, 2), ",", ".", 1, -1, CompareMethod.Binary))
+                            swb.WriteLine(Replace(Res.efforts(i, j03, Position.AXIAL), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, Position.MOMENT_Y), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, Position.MOMENT_Z), ",", ".", 1, -1, CompareMethod.Binary))
                             swb.WriteLine("1 " & Replace(Parametres_calcul.halfwavelength_tolerance, ",", ".", 1, -1, CompareMethod.Binary))
                             swb.WriteLine(Parametres_calcul.numbermax_iterations)
                             swb.WriteLine("1")
@@ -227,7 +227,7 @@ Partial Public Class Form1
             For i As Integer = 0 To 10
                 For j03 As Integer = 0 To 3
 
-                    If Not (Res.efforts(i, j03, 0) = 0 And Res.efforts(i, j03, 1) = 0 And Res.efforts(i, j03, 2) = 0) Then
+                    If Not (Res.efforts(i, j03, Position.AXIAL) = 0 And Res.efforts(i, j03, Position.MOMENT_Y) = 0 And Res.efforts(i, j03, Position.MOMENT_Z) = 0) Then
 
                         'Ecriture du adonnees dans Input.txt
                         Using swb As New StreamWriter("Input.txt", False, System.Text.Encoding.Default)
@@ -236,7 +236,7 @@ Partial Public Class Form1
                             swb.WriteLine(Parametres_calcul.numbfib_FaF & " " & Parametres_calcul.numbfib_FaW)
                             swb.WriteLine(Parametres_calcul.numbfib_CaF & " " & Parametres_calcul.numbfib_CaW)
                             swb.WriteLine(Parametres_calcul.Young_modulus & " " & (Profile_choisi.fy * 1000))
-                            swb.WriteLine(Replace(Res.efforts(i, j03, 0), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, 1), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, 2), ",", ".", 1, -1, CompareMethod.Binary))
+                            swb.WriteLine(Replace(Res.efforts(i, j03, Position.AXIAL), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, Position.MOMENT_Y), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j03, Position.MOMENT_Z), ",", ".", 1, -1, CompareMethod.Binary))
                             swb.WriteLine(Parametres_calcul.numbermax_loadsteps & " " & Replace(Parametres_calcul.alpha, ",", ".", 1, -1, CompareMethod.Binary) & " " & Parametres_calcul.numbermax_iterperstep & " " & Replace(Parametres_calcul.beta, ",", ".", 1, -1, CompareMethod.Binary))
                             swb.WriteLine("1")
                         End Using
@@ -453,7 +453,7 @@ Partial Public Class Form1
             For i As Integer = 0 To 10
                 For j04 As Integer = 0 To 3
 
-                    If Not (Res.efforts(i, j04, 0) = 0 And Res.efforts(i, j04, 1) = 0 And Res.efforts(i, j04, 2) = 0) Then
+                    If Not (Res.efforts(i, j04, Position.AXIAL) = 0 And Res.efforts(i, j04, Position.MOMENT_Y) = 0 And Res.efforts(i, j04, Position.MOMENT_Z) = 0) Then
 
 
                         'Ecriture des donnees dans InputFile_LBA.txt
@@ -466,7 +466,7 @@ Partial Public Class Form1
                             ' Unlike the rectangular input, the order here is N, Mz and then My
                             ' with its sign flipped. The plastic input for this shape uses the
                             ' same order and sign, and the two must stay in step.
-                            sw.WriteLine(Replace(Res.efforts(i, j04, 0), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j04, 2), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(-(Res.efforts(i, j04, 1)), ",", ".", 1, -1, CompareMethod.Binary))
+                            sw.WriteLine(Replace(Res.efforts(i, j04, Position.AXIAL), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j04, Position.MOMENT_Z), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(-(Res.efforts(i, j04, Position.MOMENT_Y)), ",", ".", 1, -1, CompareMethod.Binary))
                             sw.WriteLine(Parametres_calcul.EHS_EL_maxnumbsteps & " " & Replace(Parametres_calcul.EHS_EL_parameter, ",", ".", 1, -1, CompareMethod.Binary))
                             sw.WriteLine(Parametres_calcul.EHS_EL_export)
                         End Using
@@ -639,13 +639,13 @@ Partial Public Class Form1
             For i As Integer = 0 To 10
                 For j04 As Integer = 0 To 3
 
-                    If Not (Res.efforts(i, j04, 0) = 0 And Res.efforts(i, j04, 1) = 0 And Res.efforts(i, j04, 2) = 0) Then
+                    If Not (Res.efforts(i, j04, Position.AXIAL) = 0 And Res.efforts(i, j04, Position.MOMENT_Y) = 0 And Res.efforts(i, j04, Position.MOMENT_Z) = 0) Then
 
                         'Ecriture du adonnees dans InputFile_PLP.txt
                         Using sw As New StreamWriter("InputFile_PLP.txt", False, System.Text.Encoding.Default)
                             sw.WriteLine(Replace((Profile_choisi.Section.Hauteur - Profile_choisi.Section.Epaisseur) / 2000, ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace((Profile_choisi.Section.Largeur - Profile_choisi.Section.Epaisseur) / 2000, ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Profile_choisi.Section.Epaisseur / 1000, ",", ".", 1, -1, CompareMethod.Binary) & " " & Parametres_calcul.EHS_Pl_numbofwalls & " " & Parametres_calcul.EHS_Pl_numboffibers)
                             sw.WriteLine(Parametres_calcul.Young_modulus & " " & (Profile_choisi.fy * 1000))
-                            sw.WriteLine(Replace(Res.efforts(i, j04, 0), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j04, 2), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(-(Res.efforts(i, j04, 1)), ",", ".", 1, -1, CompareMethod.Binary))
+                            sw.WriteLine(Replace(Res.efforts(i, j04, Position.AXIAL), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(Res.efforts(i, j04, Position.MOMENT_Z), ",", ".", 1, -1, CompareMethod.Binary) & " " & Replace(-(Res.efforts(i, j04, Position.MOMENT_Y)), ",", ".", 1, -1, CompareMethod.Binary))
                             sw.WriteLine(Parametres_calcul.EHS_Pl_maxnumbloadsteps & " " & Replace(Parametres_calcul.EHS_Pl_alpha, ",", ".", 1, -1, CompareMethod.Binary) & " " & Parametres_calcul.EHS_Pl_maxnumbitersteps & " " & Replace(Parametres_calcul.EHS_Pl_beta, ",", ".", 1, -1, CompareMethod.Binary))
                             sw.WriteLine(Parametres_calcul.EHS_Pl_export)
                         End Using
@@ -859,7 +859,7 @@ Partial Public Class Form1
                 ' The seed is four times alpha_ela of pair (0, 0), and every position gets the
                 ' same seed. It is only an upper bound for the minimum search. If no pair goes
                 ' below it, comb_def(j) stays 0.
-                Res.RHS_KhiLRel_min(j) = 4 * ((Profile_choisi.fy * 1000) / (Abs(Res.efforts(0, 0, 0) / coeff_aire) * 10000 + (Abs(Res.efforts(0, 0, 1) * lZ / coeff_inertie_yy) + Abs(Res.efforts(0, 0, 2) * lY / coeff_inertie_zz)) * 100000))
+                Res.RHS_KhiLRel_min(j) = 4 * ((Profile_choisi.fy * 1000) / (Abs(Res.efforts(0, 0, Position.AXIAL) / coeff_aire) * 10000 + (Abs(Res.efforts(0, 0, Position.MOMENT_Y) * lZ / coeff_inertie_yy) + Abs(Res.efforts(0, 0, Position.MOMENT_Z) * lY / coeff_inertie_zz)) * 100000))
             Next
 
 
@@ -870,13 +870,13 @@ Partial Public Class Form1
                     ' Load factor at which the summed absolute stress at the worst corner reaches
                     ' fy × 1000. With all efforts zero the denominator is 0, and Double division
                     ' gives +Infinity rather than an exception.
-                    Res.alpha_ela(i, j) = (Profile_choisi.fy * 1000) / (Abs(Res.efforts(i, j, 0) / coeff_aire) * 10000 + (Abs(Res.efforts(i, j, 1) * lZ / coeff_inertie_yy) + Abs(Res.efforts(i, j, 2) * lY / coeff_inertie_zz)) * 100000)
+                    Res.alpha_ela(i, j) = (Profile_choisi.fy * 1000) / (Abs(Res.efforts(i, j, Position.AXIAL) / coeff_aire) * 10000 + (Abs(Res.efforts(i, j, Position.MOMENT_Y) * lZ / coeff_inertie_yy) + Abs(Res.efforts(i, j, Position.MOMENT_Z) * lY / coeff_inertie_zz)) * 100000)
 
                     ' For example, alpha_ela 1.2 and alpha_cri 4.8 give 0.5. A negative alpha_crit
                     ' (-1 for unloaded pairs) raised to 0.5 gives NaN.
                     Res.RHS_lambdaL(i, j) = (Res.alpha_ela(i, j) / Res.alpha_cri(i, j)) ^ 0.5
 
-                    Dim fx As Double = Res.efforts(i, j, 0), My As Double = Res.efforts(i, j, 1), Mz As Double = Res.efforts(i, j, 2)
+                    Dim fx As Double = Res.efforts(i, j, Position.AXIAL), My As Double = Res.efforts(i, j, Position.MOMENT_Y), Mz As Double = Res.efforts(i, j, Position.MOMENT_Z)
 
                     Dim level_set_vect As New List(Of Double)
                     ' Signed stress at the four corners, in order (+My, +Mz), (-My, +Mz), (-My,
@@ -1026,7 +1026,7 @@ Partial Public Class Form1
 
 
             For j = 0 To 3
-                Res.RHS_KhiLRel_min(j) = 4 * ((Profile_choisi.fy * 1000) / (Abs(Res.efforts(0, 0, 0) / coeff_aire) * 10000 + (Abs(Res.efforts(0, 0, 1) * lZ / coeff_inertie_yy) + Abs(Res.efforts(0, 0, 2) * lY / coeff_inertie_zz)) * 100000))
+                Res.RHS_KhiLRel_min(j) = 4 * ((Profile_choisi.fy * 1000) / (Abs(Res.efforts(0, 0, Position.AXIAL) / coeff_aire) * 10000 + (Abs(Res.efforts(0, 0, Position.MOMENT_Y) * lZ / coeff_inertie_yy) + Abs(Res.efforts(0, 0, Position.MOMENT_Z) * lY / coeff_inertie_zz)) * 100000))
             Next
 
 
@@ -1034,9 +1034,9 @@ Partial Public Class Form1
 
                 For j = 0 To 3
 
-                    Dim N As Double = Res.efforts(i, j, 0)
-                    Dim My As Double = Res.efforts(i, j, 1)
-                    Dim Mz As Double = Res.efforts(i, j, 2)
+                    Dim N As Double = Res.efforts(i, j, Position.AXIAL)
+                    Dim My As Double = Res.efforts(i, j, Position.MOMENT_Y)
+                    Dim Mz As Double = Res.efforts(i, j, Position.MOMENT_Z)
 
                     ' 31 points over a quarter ellipse in steps of π/60 (3°). Absolute values are
                     ' summed, so by symmetry one quarter covers the whole section.

@@ -7,7 +7,7 @@ Partial Public Class Form1
 
     Public Sub Remplissage_efforts()
 
-        '3nts du tableau : Position                  | Combinaison                 | Direction    | Efforts
+        'Eléments du tableau : Position                  | Combinaison                 | Direction    | Efforts
         Dim gyyDisLoad As Double = Chargement.GyyDisLoad
         Dim gyyPointLoad As Double = Chargement.GyyPointLoad
         Dim gyyMl As Double = Chargement.GyyMl
@@ -47,27 +47,27 @@ Partial Public Class Form1
         For i As Integer = 0 To 10
             'Efforts normaux 
 
-            Res.efforts(i, 0, 0) = Poutre.GammaGsup * Chargement.GAxialEffort + Poutre.GammaQ * Chargement.Q1AxialEffort + (Poutre.GammaQ * Poutre.Psi02 * Chargement.Q2AxialEffort)
+            Res.efforts(i, 0, Position.AXIAL) = Poutre.GammaGsup * Chargement.GAxialEffort + Poutre.GammaQ * Chargement.Q1AxialEffort + (Poutre.GammaQ * Poutre.Psi02 * Chargement.Q2AxialEffort)
             ' The axial force does not depend on i, so every section gets the same four values.
             ' Example for combination 0: G = 10, Q1 = 4, Q2 = 2, GammaGsup = 1.35, GammaQ = 1.5,
             ' Psi02 = 1.2 gives 13.5 + 6 + 3.6 = 23.1.
-            Res.efforts(i, 1, 0) = Poutre.GammaGsup * Chargement.GAxialEffort + Poutre.GammaQ * Poutre.Psi01 * Chargement.Q1AxialEffort + (Poutre.GammaQ * Chargement.Q2AxialEffort)
-            Res.efforts(i, 2, 0) = Poutre.GammaGinf * Chargement.GAxialEffort + Poutre.GammaQ * Chargement.Q1AxialEffort + (Poutre.GammaQ * Poutre.Psi02 * Chargement.Q2AxialEffort)
-            Res.efforts(i, 3, 0) = Poutre.GammaGinf * Chargement.GAxialEffort + Poutre.GammaQ * Poutre.Psi01 * Chargement.Q1AxialEffort + (Poutre.GammaQ * Chargement.Q2AxialEffort)
+            Res.efforts(i, 1, Position.AXIAL) = Poutre.GammaGsup * Chargement.GAxialEffort + Poutre.GammaQ * Poutre.Psi01 * Chargement.Q1AxialEffort + (Poutre.GammaQ * Chargement.Q2AxialEffort)
+            Res.efforts(i, 2, Position.AXIAL) = Poutre.GammaGinf * Chargement.GAxialEffort + Poutre.GammaQ * Chargement.Q1AxialEffort + (Poutre.GammaQ * Poutre.Psi02 * Chargement.Q2AxialEffort)
+            Res.efforts(i, 3, Position.AXIAL) = Poutre.GammaGinf * Chargement.GAxialEffort + Poutre.GammaQ * Poutre.Psi01 * Chargement.Q1AxialEffort + (Poutre.GammaQ * Chargement.Q2AxialEffort)
 
             'Moment selon y 
-            Res.efforts(i, 0, 1) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 0, Position.MOMENT_Y) = (Poutre.GammaGsup * Moment_selon_x(CSng(i / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng(i / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
             ' Moments follow the same combination pattern as the axial forces. CSng(i / 10) is the
             ' fraction x because / is floating-point division in VB, so i = 5 yields exactly 0.5.
-            Res.efforts(i, 1, 1) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
-            Res.efforts(i, 2, 1) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
-            Res.efforts(i, 3, 1) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 1, Position.MOMENT_Y) = (Poutre.GammaGsup * Moment_selon_x(CSng(i / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng(i / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 2, Position.MOMENT_Y) = (Poutre.GammaGinf * Moment_selon_x(CSng(i / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng(i / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
+            Res.efforts(i, 3, Position.MOMENT_Y) = (Poutre.GammaGinf * Moment_selon_x(CSng(i / 10), gyyDisLoad, gyyPointLoad, gyyMl, gyyMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng(i / 10), q1yyDisLoad, q1yyPointLoad, q1yyMl, q1yyMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q2yyDisLoad, q2yyPointLoad, q2yyMl, q2yyMr))
             'Moment selon z
-            Res.efforts(i, 0, 2) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 0, Position.MOMENT_Z) = (Poutre.GammaGsup * Moment_selon_x(CSng(i / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng(i / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
             ' The z moments use the zz loads with the same factors as the y moments above.
-            Res.efforts(i, 1, 2) = (Poutre.GammaGsup * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
-            Res.efforts(i, 2, 2) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
-            Res.efforts(i, 3, 2) = (Poutre.GammaGinf * Moment_selon_x(CSng((i) / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng((i) / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng((i) / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 1, Position.MOMENT_Z) = (Poutre.GammaGsup * Moment_selon_x(CSng(i / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng(i / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 2, Position.MOMENT_Z) = (Poutre.GammaGinf * Moment_selon_x(CSng(i / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Poutre.Psi02 * Moment_selon_x(CSng(i / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
+            Res.efforts(i, 3, Position.MOMENT_Z) = (Poutre.GammaGinf * Moment_selon_x(CSng(i / 10), gzzDisLoad, gzzPointLoad, gzzMl, gzzMr)) + (Poutre.GammaQ * Poutre.Psi01 * Moment_selon_x(CSng(i / 10), q1zzDisLoad, q1zzPointLoad, q1zzMl, q1zzMr)) + (Poutre.GammaQ * Moment_selon_x(CSng(i / 10), q2zzDisLoad, q2zzPointLoad, q2zzMl, q2zzMr))
         Next
 
     End Sub

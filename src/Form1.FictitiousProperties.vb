@@ -62,14 +62,14 @@ Partial Public Class Form1
 
         ' Mx takes the end moment of sections 0 and 10 with the larger magnitude, and Mfond the
         ' other, both with their signs, so Mfond / Mx is negative in double curvature.
-        Mx = Math.Max(Math.Abs(Res.efforts(0, num_comb, 1)), Math.Abs(Res.efforts(10, num_comb, 1)))
-        Mfond = Math.Min(Math.Abs(Res.efforts(0, num_comb, 1)), Math.Abs(Res.efforts(10, num_comb, 1)))
-        If Math.Abs(Res.efforts(0, num_comb, 1)) = Mx Then
-            Mx = Res.efforts(0, num_comb, 1)
-            Mfond = Res.efforts(10, num_comb, 1)
+        Mx = Math.Max(Math.Abs(Res.efforts(0, num_comb, Position.MOMENT_Y)), Math.Abs(Res.efforts(10, num_comb, Position.MOMENT_Y)))
+        Mfond = Math.Min(Math.Abs(Res.efforts(0, num_comb, Position.MOMENT_Y)), Math.Abs(Res.efforts(10, num_comb, Position.MOMENT_Y)))
+        If Math.Abs(Res.efforts(0, num_comb, Position.MOMENT_Y)) = Mx Then
+            Mx = Res.efforts(0, num_comb, Position.MOMENT_Y)
+            Mfond = Res.efforts(10, num_comb, Position.MOMENT_Y)
         Else
-            Mx = Res.efforts(10, num_comb, 1)
-            Mfond = Res.efforts(0, num_comb, 1)
+            Mx = Res.efforts(10, num_comb, Position.MOMENT_Y)
+            Mfond = Res.efforts(0, num_comb, Position.MOMENT_Y)
         End If
 
         Dim fd As Double
@@ -81,7 +81,7 @@ Partial Public Class Form1
         ' from phi = Mx / fd = 0.
         K1fond = Mfond / Mx
         ' With no moment at the ends nor at midspan there is no y-y bending: Bm and Myd are 0.
-        If Mx = 0 And Res.efforts(5, num_comb, 1) = 0 Then
+        If Mx = 0 And Res.efforts(5, num_comb, Position.MOMENT_Y) = 0 Then
             Bm = 0
         Else
             If EM Then
@@ -89,7 +89,7 @@ Partial Public Class Form1
                 Bm = Math.Max(0.4, 0.6 + 0.4 * K1fond)
             Else
                 ' Index 5 is the middle of sections 0 to 10, whose end values give Mx and Mfond.
-                fd = Res.efforts(5, num_comb, 1)
+                fd = Res.efforts(5, num_comb, Position.MOMENT_Y)
 
                 ' When |fd| < |Mx|, phi = fd / Mx stays inside (-1, 1). Otherwise phi = Mx / fd,
                 ' and fd cannot be zero there because Mx and fd are not both zero.
@@ -145,14 +145,14 @@ Partial Public Class Form1
         Dim Mx_g As Double
         Dim Mfond_g As Double
 
-        Mx_g = Math.Max(Math.Abs(Res.efforts(0, num_comb, 2)), Math.Abs(Res.efforts(10, num_comb, 2)))
-        Mfond_g = Math.Min(Math.Abs(Res.efforts(0, num_comb, 2)), Math.Abs(Res.efforts(10, num_comb, 2)))
-        If Math.Abs(Res.efforts(0, num_comb, 2)) = Mx_g Then
-            Mx_g = Res.efforts(0, num_comb, 2)
-            Mfond_g = Res.efforts(10, num_comb, 2)
+        Mx_g = Math.Max(Math.Abs(Res.efforts(0, num_comb, Position.MOMENT_Z)), Math.Abs(Res.efforts(10, num_comb, Position.MOMENT_Z)))
+        Mfond_g = Math.Min(Math.Abs(Res.efforts(0, num_comb, Position.MOMENT_Z)), Math.Abs(Res.efforts(10, num_comb, Position.MOMENT_Z)))
+        If Math.Abs(Res.efforts(0, num_comb, Position.MOMENT_Z)) = Mx_g Then
+            Mx_g = Res.efforts(0, num_comb, Position.MOMENT_Z)
+            Mfond_g = Res.efforts(10, num_comb, Position.MOMENT_Z)
         Else
-            Mx_g = Res.efforts(10, num_comb, 2)
-            Mfond_g = Res.efforts(0, num_comb, 2)
+            Mx_g = Res.efforts(10, num_comb, Position.MOMENT_Z)
+            Mfond_g = Res.efforts(0, num_comb, Position.MOMENT_Z)
         End If
 
         Dim fd_g As Double
@@ -160,14 +160,14 @@ Partial Public Class Form1
         Dim K1fond_g As Double
 
         K1fond_g = Mfond_g / Mx_g
-        If Mx_g = 0 And Res.efforts(5, num_comb, 2) = 0 Then
+        If Mx_g = 0 And Res.efforts(5, num_comb, Position.MOMENT_Z) = 0 Then
             Bm_g = 0
         Else
             If EM_g Then
                 '' End MomentS
                 Bm_g = Math.Max(0.4, 0.6 + 0.4 * K1fond_g)
             Else
-                fd_g = Res.efforts(5, num_comb, 2)
+                fd_g = Res.efforts(5, num_comb, Position.MOMENT_Z)
 
                 If Math.Abs(fd_g) < Math.Abs(Mx_g) Then
                     phi_g = fd_g / Mx_g
@@ -220,7 +220,7 @@ Partial Public Class Form1
 
         ' Axial force is taken at section 0 only, as a magnitude, so tension and compression are
         ' treated alike.
-        N = Math.Abs(Res.efforts(0, num_comb, 0))
+        N = Math.Abs(Res.efforts(0, num_comb, Position.AXIAL))
 
         Dim My_0 As Double
         Dim Mz_0 As Double
@@ -232,11 +232,11 @@ Partial Public Class Form1
         ' My_0 and Mz_0 start at 0, so they end as the largest moment magnitude over all 11
         ' sections. Bm then scales that peak into the design moment.
         For index = 0 To 10
-            If My_0 < Math.Abs(Res.efforts(index, num_comb, 1)) Then
-                My_0 = Math.Abs(Res.efforts(index, num_comb, 1))
+            If My_0 < Math.Abs(Res.efforts(index, num_comb, Position.MOMENT_Y)) Then
+                My_0 = Math.Abs(Res.efforts(index, num_comb, Position.MOMENT_Y))
             End If
-            If Mz_0 < Math.Abs(Res.efforts(index, num_comb, 2)) Then
-                Mz_0 = Math.Abs(Res.efforts(index, num_comb, 2))
+            If Mz_0 < Math.Abs(Res.efforts(index, num_comb, Position.MOMENT_Z)) Then
+                Mz_0 = Math.Abs(Res.efforts(index, num_comb, Position.MOMENT_Z))
             End If
         Next
 

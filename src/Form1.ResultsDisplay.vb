@@ -47,9 +47,9 @@ Partial Public Class Form1
                 TB_ap.Text = Math.Round(Res.alpha_pla(pos, combi), 2)                               'Coeff plastique
             End If
             'Effoxts sur la barre 
-            Dim N As Double = Res.efforts(pos, combi, 0)
-            Dim My As Double = Res.efforts(pos, combi, 1)
-            Dim Mz As Double = Res.efforts(pos, combi, 2)
+            Dim N As Double = Res.efforts(pos, combi, Position.AXIAL)
+            Dim My As Double = Res.efforts(pos, combi, Position.MOMENT_Y)
+            Dim Mz As Double = Res.efforts(pos, combi, Position.MOMENT_Z)
             'Bras de leviers du chandelle
             Dim BLpy As Double = (Profile_choisi.Section.Largeur - Profile_choisi.Section.Epaisseur) / 2
             Dim BLpz As Double = (Profile_choisi.Section.Hauteur - Profile_choisi.Section.Epaisseur) / 2
@@ -78,10 +78,10 @@ Partial Public Class Form1
                     End If
                 End If
                 'Calcul de My max
-                Dim My_max_comb As Double = Math.Abs(Res.efforts(0, combi, 1))
+                Dim My_max_comb As Double = Math.Abs(Res.efforts(0, combi, Position.MOMENT_Y))
                 ' The search starts from station 0 and covers all 11 stations.
                 For i = 0 To 10
-                    If Math.Abs(Res.efforts(i, combi, 1)) > My_max_comb Then My_max_comb = Math.Abs(Res.efforts(i, combi, 1))
+                    If Math.Abs(Res.efforts(i, combi, Position.MOMENT_Y)) > My_max_comb Then My_max_comb = Math.Abs(Res.efforts(i, combi, Position.MOMENT_Y))
                 Next
 
                 ' The modulus comes from the yy function and is paired with the My maximum in
@@ -128,7 +128,7 @@ Partial Public Class Form1
                         ' Ratio of the smaller to the larger end moment, negative when the ends
                         ' bend in opposite senses, e.g. ends 40 and -20 give -0.5 and Cmy_0 = 0.4.
                         ' If both ends are zero the ratio is 0/0 and Cmy_0 stays 1.
-                        Dim phi_y As Double = Min(Abs(Res.efforts(0, combi, 1)), Abs(Res.efforts(10, combi, 1))) / Max(Abs(Res.efforts(0, combi, 1)), Abs(Res.efforts(10, combi, 1))) * Sign(Res.efforts(0, combi, 1) * Res.efforts(10, combi, 1))
+                        Dim phi_y As Double = Min(Abs(Res.efforts(0, combi, Position.MOMENT_Y)), Abs(Res.efforts(10, combi, Position.MOMENT_Y))) / Max(Abs(Res.efforts(0, combi, Position.MOMENT_Y)), Abs(Res.efforts(10, combi, Position.MOMENT_Y))) * Sign(Res.efforts(0, combi, Position.MOMENT_Y) * Res.efforts(10, combi, Position.MOMENT_Y))
                         If Not Double.IsNaN(phi_y) Then Cmy_0 = 0.6 + 0.4 * phi_y
                     Else
                         Cmy_0 = 1
@@ -157,7 +157,7 @@ Partial Public Class Form1
                     Res.RHS_KhiG = Res.RHS_KhiGy
                     ' Zero or negative N takes the global factor as 1, overriding the value just
                     ' computed.
-                    If Res.efforts(pos, combi, 0) <= 0 Then
+                    If Res.efforts(pos, combi, Position.AXIAL) <= 0 Then
                         Res.RHS_KhiGy = 1
                         Res.RHS_KhiG = Res.RHS_KhiGy
                     Else
@@ -167,9 +167,9 @@ Partial Public Class Form1
                 Else
                     Chargement.axe_z_unloaded = False
                     'réassigne la valeur de Mz et Mel
-                    Dim Mz_max_comb As Double = Math.Abs(Res.efforts(0, combi, 2))
+                    Dim Mz_max_comb As Double = Math.Abs(Res.efforts(0, combi, Position.MOMENT_Z))
                     For i = 0 To 10
-                        If Math.Abs(Res.efforts(i, combi, 2)) > Mz_max_comb Then Mz_max_comb = Math.Abs(Res.efforts(i, combi, 2))
+                        If Math.Abs(Res.efforts(i, combi, Position.MOMENT_Z)) > Mz_max_comb Then Mz_max_comb = Math.Abs(Res.efforts(i, combi, Position.MOMENT_Z))
                     Next
                     Dim Mel_yy As Double = Module_flexion_el_zzRHS(Profile_choisi.Section.Hauteur, Profile_choisi.Section.Largeur, Profile_choisi.Section.Epaisseur, Profile_choisi.Section.Rayon_int, Profile_choisi.Section.Rayon_out)
                     ' Same form as epsilon, using the largest Mz and the zz modulus.
@@ -202,7 +202,7 @@ Partial Public Class Form1
                     Dim Cmz_0 As Single = 1
                     If (CB_GzzEndMoments.Checked = True Or CB_Q1zzEndMoments.Checked = True Or CB_Q2zzEndMoments.Checked = True) Then
                         If (Not (CB_GzzDisLoad.Checked = True Or CB_Q1zzDisLoad.Checked = True Or CB_Q2zzDisLoad.Checked = True Or CB_GzzPointLoad.Checked = True Or CB_Q1zzPointLoad.Checked = True Or CB_Q2zzPointLoad.Checked = True)) Then
-                            Dim phi_z As Double = Min(Abs(Res.efforts(0, combi, 2)), Abs(Res.efforts(10, combi, 2))) / Max(Abs(Res.efforts(0, combi, 2)), Abs(Res.efforts(10, combi, 2))) * Sign(Res.efforts(0, combi, 2) * Res.efforts(10, combi, 2))
+                            Dim phi_z As Double = Min(Abs(Res.efforts(0, combi, Position.MOMENT_Z)), Abs(Res.efforts(10, combi, Position.MOMENT_Z))) / Max(Abs(Res.efforts(0, combi, Position.MOMENT_Z)), Abs(Res.efforts(10, combi, Position.MOMENT_Z))) * Sign(Res.efforts(0, combi, Position.MOMENT_Z) * Res.efforts(10, combi, Position.MOMENT_Z))
                             If Not Double.IsNaN(phi_z) Then Cmz_0 = 0.6 + 0.4 * phi_z
                         Else
                             Cmz_0 = 1
@@ -233,7 +233,7 @@ Partial Public Class Form1
                     Res.RHS_KhiGz = Min(1 / (a_z + (a_z ^ 2 - eta_z * (1 + epsilon * Cmy_0) * Res.RHS_lambdaGz ^ 2) ^ 0.5), 1)
                     ' The smaller of the two axis factors governs.
                     Res.RHS_KhiG = Min(Res.RHS_KhiGy, Res.RHS_KhiGz)
-                    If Res.efforts(pos, combi, 0) <= 0 Then
+                    If Res.efforts(pos, combi, Position.AXIAL) <= 0 Then
                         Res.RHS_KhiG = 1
                     End If
                 End If
@@ -252,14 +252,14 @@ Partial Public Class Form1
                 Dim CBpointD As Boolean = (CB_GzzPointLoad.Checked = True Or CB_Q1zzPointLoad.Checked = True Or CB_Q2zzPointLoad.Checked = True) And (Not (CB_GzzDisLoad.Checked = True Or CB_Q1zzDisLoad.Checked = True Or CB_Q2zzDisLoad.Checked = True))
                 Dim CBextD As Boolean = ((CB_GzzEndMoments.Checked = True Or CB_Q1zzEndMoments.Checked = True Or CB_Q2zzEndMoments.Checked = True) And (Not (CB_GzzDisLoad.Checked = True Or CB_Q1zzDisLoad.Checked = True Or CB_Q2zzDisLoad.Checked = True Or CB_GzzPointLoad.Checked = True Or CB_Q1zzPointLoad.Checked = True Or CB_Q2zzPointLoad.Checked = True)))
                 'Calcul de My 1 max, My 1 min et Kappa G
-                Dim My1max As Double = Math.Max(Math.Abs(Res.efforts(0, combi, 1)), Math.Abs(Res.efforts(10, combi, 1)))
-                Dim My1min As Double = Math.Min(Math.Abs(Res.efforts(0, combi, 1)), Math.Abs(Res.efforts(10, combi, 1)))
-                If Math.Abs(Res.efforts(0, combi, 1)) = My1max Then
-                    My1max = Res.efforts(0, combi, 1)
-                    My1min = Res.efforts(10, combi, 1)
+                Dim My1max As Double = Math.Max(Math.Abs(Res.efforts(0, combi, Position.MOMENT_Y)), Math.Abs(Res.efforts(10, combi, Position.MOMENT_Y)))
+                Dim My1min As Double = Math.Min(Math.Abs(Res.efforts(0, combi, Position.MOMENT_Y)), Math.Abs(Res.efforts(10, combi, Position.MOMENT_Y)))
+                If Math.Abs(Res.efforts(0, combi, Position.MOMENT_Y)) = My1max Then
+                    My1max = Res.efforts(0, combi, Position.MOMENT_Y)
+                    My1min = Res.efforts(10, combi, Position.MOMENT_Y)
                 Else
-                    My1max = Res.efforts(10, combi, 1)
-                    My1min = Res.efforts(0, combi, 1)
+                    My1max = Res.efforts(10, combi, Position.MOMENT_Y)
+                    My1min = Res.efforts(0, combi, Position.MOMENT_Y)
                 End If
                 ' When both end moments are zero this divides 0 by 0 and gives NaN, which does no
                 ' harm only because kG is then 0, with no moment at all, or taken from psiG = 0
@@ -267,13 +267,13 @@ Partial Public Class Form1
                 Dim KappaG As Double = My1min / My1max
                 'Calcul du k selon les 4 cas :
                 Dim kG As Double
-                If My1max = 0 And Res.efforts(5, combi, 1) = 0 Then 'division par 0
+                If My1max = 0 And Res.efforts(5, combi, Position.MOMENT_Y) = 0 Then 'division par 0
                     kG = 0
                 ElseIf CBextG = True Then 'Gangement avec moment à l'extrémité
                     kG = Math.Max(0.4, 0.6 + 0.4 * KappaG)
                 Else
                     'Calcul des deux conditions de kG
-                    Dim My2max As Double = Res.efforts(5, combi, 1)
+                    Dim My2max As Double = Res.efforts(5, combi, Position.MOMENT_Y)
                     If Math.Abs(My2max) < Math.Abs(My1max) Then 'Cas : Moment est une bosse
                         Dim psiG As Double = My2max / My1max
                         If psiG >= 0 Then 'First case of hump
@@ -323,25 +323,25 @@ Partial Public Class Form1
                     End If
                 End If
                 'Calcul de Mz 1 max, Mz 1 min et Kappa D
-                Dim Mz1max As Double = Math.Max(Math.Abs(Res.efforts(0, combi, 2)), Math.Abs(Res.efforts(10, combi, 2)))
-                Dim Mz1min As Double = Math.Min(Math.Abs(Res.efforts(0, combi, 2)), Math.Abs(Res.efforts(10, combi, 2)))
-                If Math.Abs(Res.efforts(0, combi, 2)) = Mz1max Then
-                    Mz1max = Res.efforts(0, combi, 2)
-                    Mz1min = Res.efforts(10, combi, 2)
+                Dim Mz1max As Double = Math.Max(Math.Abs(Res.efforts(0, combi, Position.MOMENT_Z)), Math.Abs(Res.efforts(10, combi, Position.MOMENT_Z)))
+                Dim Mz1min As Double = Math.Min(Math.Abs(Res.efforts(0, combi, Position.MOMENT_Z)), Math.Abs(Res.efforts(10, combi, Position.MOMENT_Z)))
+                If Math.Abs(Res.efforts(0, combi, Position.MOMENT_Z)) = Mz1max Then
+                    Mz1max = Res.efforts(0, combi, Position.MOMENT_Z)
+                    Mz1min = Res.efforts(10, combi, Position.MOMENT_Z)
                 Else
-                    Mz1max = Res.efforts(10, combi, 2)
-                    Mz1min = Res.efforts(0, combi, 2)
+                    Mz1max = Res.efforts(10, combi, Position.MOMENT_Z)
+                    Mz1min = Res.efforts(0, combi, Position.MOMENT_Z)
                 End If
                 Dim KappaD As Double = Mz1min / Mz1max
                 'Calcul du k selon les 4 cas :
                 Dim kD As Double
-                If Mz1max = 0 And Res.efforts(5, combi, 2) = 0 Then 'division par 0
+                If Mz1max = 0 And Res.efforts(5, combi, Position.MOMENT_Z) = 0 Then 'division par 0
                     kD = 0
                 ElseIf CBextD = True Then 'Devering avec moment à l'extrémité
                     kD = Math.Max(0.4, 0.6 + 0.4 * KappaD)
                 Else
                     'Calcul des deux conditions de kD
-                    Dim Mz2max As Double = Res.efforts(5, combi, 2)
+                    Dim Mz2max As Double = Res.efforts(5, combi, Position.MOMENT_Z)
                     If Math.Abs(Mz2max) < Math.Abs(Mz1max) Then 'Cas : Moment est une bosse
                         Dim psiD As Double = Mz2max / Mz1max
                         If psiD >= 0 Then 'First case of hump
@@ -387,13 +387,13 @@ Partial Public Class Form1
                     End If
                 End If
                 'Calcul de F max
-                Dim Fmax As Double = Math.Abs(Res.efforts(0, combi, 0))
+                Dim Fmax As Double = Math.Abs(Res.efforts(0, combi, Position.AXIAL))
                 ' Both start at 0, so the loop keeps the largest magnitude over all 11 stations.
                 Dim My_max_comb As Double = 0
                 Dim Mz_max_comb As Double = 0
                 For i = 0 To 10
-                    If My_max_comb < Math.Abs(Res.efforts(i, combi, 1)) Then My_max_comb = Math.Abs(Res.efforts(i, combi, 1))
-                    If Mz_max_comb < Math.Abs(Res.efforts(i, combi, 2)) Then Mz_max_comb = Math.Abs(Res.efforts(i, combi, 2))
+                    If My_max_comb < Math.Abs(Res.efforts(i, combi, Position.MOMENT_Y)) Then My_max_comb = Math.Abs(Res.efforts(i, combi, Position.MOMENT_Y))
+                    If Mz_max_comb < Math.Abs(Res.efforts(i, combi, Position.MOMENT_Z)) Then Mz_max_comb = Math.Abs(Res.efforts(i, combi, Position.MOMENT_Z))
                 Next
                 ' Squash load A fy / 10, the same unit factor as the RHS axial term.
                 Dim MP0 As Double = Aire * Profile_choisi.fy / 10
@@ -454,7 +454,7 @@ Partial Public Class Form1
                 Dim ai As Double = 0.5 * (1 + eta + KhiLGz * Res.EHS_LambdaG ^ 2)
                 ' Capped at KhiLGz, not at 1.
                 Res.RHS_KhiG = Min(KhiLGz, KhiLGz / (ai + (ai ^ 2 - KhiLGz * Res.EHS_LambdaG ^ 2) ^ 0.5))
-                If Res.efforts(pos, combi, 0) <= 0 Then
+                If Res.efforts(pos, combi, Position.AXIAL) <= 0 Then
                     Res.RHS_KhiG = 1
                 Else
                     Res.RHS_KhiG = Min(KhiLGz, KhiLGz / (ai + (ai ^ 2 - KhiLGz * Res.EHS_LambdaG ^ 2) ^ 0.5))
@@ -571,7 +571,7 @@ Partial Public Class Form1
                 RTB_glo_verif.SelectedText = " < 1"
             End If
             'Dans le cas où aucune sollicitation tous les menues sont inutiisables : Message
-            If Res.efforts(pos, combi, 0) <> 0 Or Res.efforts(pos, combi, 1) <> 0 Or Res.efforts(pos, combi, 2) <> 0 Then 'Cas où il y a au moins un type d'effort
+            If Res.efforts(pos, combi, Position.AXIAL) <> 0 Or Res.efforts(pos, combi, Position.MOMENT_Y) <> 0 Or Res.efforts(pos, combi, Position.MOMENT_Z) <> 0 Then 'Cas où il y a au moins un type d'effort
                 GB_local.Visible = True
                 RTB_Noverif.Visible = False
             Else

@@ -544,18 +544,18 @@ Partial Public Class Form1
 		' loses the check raises this event, because RB_SOther is already checked by then.
 		If RB_S235.Checked = True Then
 			' Nuance holds the number from the grade name, for example 355 for S355.
-			Profile_choisi.Nuance() = 235
+			Profile_choisi.Nuance = 235
 		ElseIf RB_S275.Checked = True Then
-			Profile_choisi.Nuance() = 275
+			Profile_choisi.Nuance = 275
 		ElseIf RB_S355.Checked = True Then
-			Profile_choisi.Nuance() = 355
+			Profile_choisi.Nuance = 355
 		ElseIf RB_S420.Checked = True Then
-			Profile_choisi.Nuance() = 420
+			Profile_choisi.Nuance = 420
 		ElseIf RB_S460.Checked = True Then
-			Profile_choisi.Nuance() = 460
+			Profile_choisi.Nuance = 460
 		ElseIf RB_SOther.Checked = True Then
 			' 0 while the custom grade is selected. No value is read from the grade dialog here.
-			Profile_choisi.Nuance() = 0
+			Profile_choisi.Nuance = 0
 		End If
 		' Runs after every grade change, once Nuance holds the new value.
 		Onglet_res_mode_brouillard()
@@ -572,7 +572,7 @@ Partial Public Class Form1
 	''' </summary>
 	Private Sub RB_EN10219_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_EN10219.CheckedChanged
 		If RB_EN10219.Checked = True Then
-			Profile_choisi.Norme() = 10219
+			Profile_choisi.Norme = 10219
 			RB_EHS.Enabled = False
 			If RB_EHS.Checked = True Then
 				' Unchecking RB_EHS raises RB_EHS_CheckedChanged, which sets HS and reloads the
@@ -581,7 +581,7 @@ Partial Public Class Form1
 				RB_EHS.Checked = False
 			End If
 		Else
-			Profile_choisi.Norme() = 10210
+			Profile_choisi.Norme = 10210
 			RB_EHS.Enabled = True
 		End If
 		' SelectedIndex 1 is the second entry. If the list has fewer than two entries, or loading
@@ -599,7 +599,7 @@ Partial Public Class Form1
 	''' </summary>
 	Private Sub RB_EHS_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_EHS.CheckedChanged, RB_CHS.CheckedChanged, RB_RHS.CheckedChanged
 		If RB_EHS.Checked = True Then
-			Profile_choisi.HS() = "Elliptic"
+			Profile_choisi.HS = "Elliptic"
 			RB_EN10219.Enabled = False
 			If RB_EN10219.Checked = True Then
 				' Unchecking raises RB_EN10219_CheckedChanged, which sets Norme to 10210 and
@@ -611,11 +611,11 @@ Partial Public Class Form1
 			' Any shape other than elliptic enables EN 10219 again.
 			RB_EN10219.Enabled = True
 			If RB_RHS.Checked = True Then
-				Profile_choisi.HS() = "Rectangular"
+				Profile_choisi.HS = "Rectangular"
 			ElseIf RB_CHS.Checked = True Then
-				Profile_choisi.HS() = "Circular"
+				Profile_choisi.HS = "Circular"
 			Else
-				Profile_choisi.HS() = "Square"
+				Profile_choisi.HS = "Square"
 			End If
 		End If
 		' Same selection rule as in RB_EN10219_CheckedChanged. A switch between two handled shapes

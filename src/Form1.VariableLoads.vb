@@ -132,7 +132,7 @@ Partial Public Class Form1
             ' TB_Q1yyDisLoad_TextChanged. That handler stores 0 in Chargement and redraws
             ' PB_Q1yy, so an unchecked load contributes nothing. "0" parses the same way under
             ' either separator.
-            TB_Q1yyDisLoad.Text = CStr(0)
+            TB_Q1yyDisLoad.Text = "0"
         End If
         ' This call does not depend on a TextChanged being raised, so every toggle reaches it,
         ' even when the box already read "0".
@@ -144,7 +144,7 @@ Partial Public Class Form1
             TB_Q1yyPointLoad.Enabled = True
         Else
             TB_Q1yyPointLoad.Enabled = False
-            TB_Q1yyPointLoad.Text = CStr(0)
+            TB_Q1yyPointLoad.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -162,8 +162,8 @@ Partial Public Class Form1
             TB_Q1yyMr.Enabled = False
             ' Each assignment raises its own TextChanged handler, so Q1yyMl and Q1yyMr are both
             ' reset in Chargement and PB_Q1yy is invalidated.
-            TB_Q1yyMl.Text = CStr(0)
-            TB_Q1yyMr.Text = CStr(0)
+            TB_Q1yyMl.Text = "0"
+            TB_Q1yyMr.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -173,7 +173,7 @@ Partial Public Class Form1
             TB_Q1zzDisLoad.Enabled = True
         Else
             TB_Q1zzDisLoad.Enabled = False
-            TB_Q1zzDisLoad.Text = CStr(0)
+            TB_Q1zzDisLoad.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -183,7 +183,7 @@ Partial Public Class Form1
             TB_Q1zzPointLoad.Enabled = True
         Else
             TB_Q1zzPointLoad.Enabled = False
-            TB_Q1zzPointLoad.Text = CStr(0)
+            TB_Q1zzPointLoad.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -195,8 +195,8 @@ Partial Public Class Form1
         Else
             TB_Q1zzMl.Enabled = False
             TB_Q1zzMr.Enabled = False
-            TB_Q1zzMl.Text = CStr(0)
-            TB_Q1zzMr.Text = CStr(0)
+            TB_Q1zzMl.Text = "0"
+            TB_Q1zzMr.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -354,7 +354,7 @@ Partial Public Class Form1
             TB_Q2yyDisLoad.Enabled = True
         Else
             TB_Q2yyDisLoad.Enabled = False
-            TB_Q2yyDisLoad.Text = CStr(0)
+            TB_Q2yyDisLoad.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -364,7 +364,7 @@ Partial Public Class Form1
             TB_Q2yyPointLoad.Enabled = True
         Else
             TB_Q2yyPointLoad.Enabled = False
-            TB_Q2yyPointLoad.Text = CStr(0)
+            TB_Q2yyPointLoad.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -376,8 +376,8 @@ Partial Public Class Form1
         Else
             TB_Q2yyMl.Enabled = False
             TB_Q2yyMr.Enabled = False
-            TB_Q2yyMl.Text = CStr(0)
-            TB_Q2yyMr.Text = CStr(0)
+            TB_Q2yyMl.Text = "0"
+            TB_Q2yyMr.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -387,7 +387,7 @@ Partial Public Class Form1
             TB_Q2zzDisLoad.Enabled = True
         Else
             TB_Q2zzDisLoad.Enabled = False
-            TB_Q2zzDisLoad.Text = CStr(0)
+            TB_Q2zzDisLoad.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -397,7 +397,7 @@ Partial Public Class Form1
             TB_Q2zzPointLoad.Enabled = True
         Else
             TB_Q2zzPointLoad.Enabled = False
-            TB_Q2zzPointLoad.Text = CStr(0)
+            TB_Q2zzPointLoad.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub
@@ -409,8 +409,8 @@ Partial Public Class Form1
         Else
             TB_Q2zzMl.Enabled = False
             TB_Q2zzMr.Enabled = False
-            TB_Q2zzMl.Text = CStr(0)
-            TB_Q2zzMr.Text = CStr(0)
+            TB_Q2zzMl.Text = "0"
+            TB_Q2zzMr.Text = "0"
         End If
         Onglet_res_mode_brouillard()
     End Sub

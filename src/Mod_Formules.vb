@@ -5,7 +5,7 @@ Module Mod_Formules
     ''' Shared by every formula below. Dimensions enter in mm and each result is scaled to cm units
     ''' (cm², cm⁴, cm³, cm) by its divisor.
     ''' </summary>
-    Private Const PI As Double = 3.1415926535897931
+    Private Const PI As Double = Math.PI
 
     '+------------+
     '| Profil CHS |

@@ -1,6 +1,6 @@
 Module Mod_Graphiques
 
-    Const PI = 3.141592653589793
+    Const PI = Math.PI
     Const marge = 30
     Const haut_trian = 5
     Const marge_H = 5
