@@ -67,7 +67,6 @@ Module Mod_CalculationSheet
         ' lcontinue makes the page break and level-1 title appear once per section. It is set back
         ' to True before the results section.
         Dim lcontinue As Boolean = True
-        Dim Rec As Double = 0 'Position du point de controle par rapport au début de la poutre
 
         'EDITION OF THE INPUT PARAMETES
         If NiveauNDC Then 'Récupération du choix d'édition
@@ -360,35 +359,35 @@ Module Mod_CalculationSheet
         AddLigneNDC("\TABLEAU " + Format(50 - CInt(nlargeurtotale / 2), "00"))
 
         InitialiseLigne(12, HLIGNEENTETE)
-        AddCellule(TzLargeurs(0), 15, PositionTexteInCell.Centre, "x (m)")
+        AddCellule(TzLargeurs(0), Bordures.Tous, PositionTexteInCell.Centre, "x (m)")
         ' There are exactly 11 points (j = 0..10) at x = j·L/10. The first index of Res.efforts
         ' must cover 0..10.
         For j As Integer = 0 To 10
-            AddCellule(TzLargeurs(j + 1), 15, PositionTexteInCell.Centre, (j * Poutre.Longueur / 10).ToString)
+            AddCellule(TzLargeurs(j + 1), Bordures.Tous, PositionTexteInCell.Centre, (j * Poutre.Longueur / 10).ToString)
 
         Next
 
         InitialiseLigne(12, HLIGNE)
-        AddCellule(TzLargeurs(0), 15, PositionTexteInCell.Centre, "N (kN)")
+        AddCellule(TzLargeurs(0), Bordures.Tous, PositionTexteInCell.Centre, "N (kN)")
         For j As Integer = 0 To 10
-            AddCellule(TzLargeurs(j + 1), 15, PositionTexteInCell.Centre, Math.Round(Res.efforts(j, Res.comb_def, Position.AXIAL), 1).ToString)
+            AddCellule(TzLargeurs(j + 1), Bordures.Tous, PositionTexteInCell.Centre, Math.Round(Res.efforts(j, Res.comb_def, Position.AXIAL), 1).ToString)
         Next
 
         ' The N row is always printed. The My and Mz rows appear only for loaded axes, so the
         ' table has 2 to 4 rows.
         If Not Chargement.axe_y_unloaded Then
             InitialiseLigne(12, HLIGNE)
-            AddCellule(TzLargeurs(0), 15, PositionTexteInCell.Centre, "M\-y\= (kN.m)")
+            AddCellule(TzLargeurs(0), Bordures.Tous, PositionTexteInCell.Centre, "M\-y\= (kN.m)")
             For j As Integer = 0 To 10
-                AddCellule(TzLargeurs(j + 1), 15, PositionTexteInCell.Centre, Math.Round(Res.efforts(j, Res.comb_def, Position.MOMENT_Y), 1).ToString)
+                AddCellule(TzLargeurs(j + 1), Bordures.Tous, PositionTexteInCell.Centre, Math.Round(Res.efforts(j, Res.comb_def, Position.MOMENT_Y), 1).ToString)
             Next
         End If
 
         If Not Chargement.axe_z_unloaded Then
             InitialiseLigne(12, HLIGNE)
-            AddCellule(TzLargeurs(0), 15, PositionTexteInCell.Centre, "M\-z\= (kN.m)")
+            AddCellule(TzLargeurs(0), Bordures.Tous, PositionTexteInCell.Centre, "M\-z\= (kN.m)")
             For j As Integer = 0 To 10
-                AddCellule(TzLargeurs(j + 1), 15, PositionTexteInCell.Centre, Math.Round(Res.efforts(j, Res.comb_def, Position.MOMENT_Z), 1).ToString)
+                AddCellule(TzLargeurs(j + 1), Bordures.Tous, PositionTexteInCell.Centre, Math.Round(Res.efforts(j, Res.comb_def, Position.MOMENT_Z), 1).ToString)
             Next
         End If
 
@@ -458,11 +457,11 @@ Module Mod_CalculationSheet
         If nbLignes + MynbLignes > MAXLIGNEPPAG Then SautePage()
         ' The image line carries " 0 ", the width, the reserved line count and the frame flag,
         ' separated by spaces.
-        Dim Dim0 = " 0 " + pLargeur.ToString + " " + MynbLignes.ToString + " "
-        Dim Dim1 As String
-        If lCadre Then Dim1 = "CADRE" Else Dim1 = "NOCADRE"
-        Dim1 += " "
-        MyNote.AddLigneInRapport("\IMG " & MotCle & Dim0 & Dim1 & Argument)
+        Dim Dimensions = " 0 " + pLargeur.ToString + " " + MynbLignes.ToString + " "
+        Dim Cadre As String
+        If lCadre Then Cadre = "CADRE" Else Cadre = "NOCADRE"
+        Cadre += " "
+        MyNote.AddLigneInRapport("\IMG " & MotCle & Dimensions & Cadre & Argument)
         nbLignes += MynbLignes
         ' Figures are numbered in the order images are added. The caption always follows its
         ' image.
