@@ -1030,12 +1030,10 @@ Module Mod_Graphiques
     ''' πR/2.
     ''' </summary>
     Private Function computeDPT(ByVal r1 As Double, ByVal r2 As Double, ByVal theta As Double, ByVal num_integrales As Double) As Double   ' PT signifie part de theta
-        Dim part1, part2, part3, result As Double
+        Dim part1, part2 As Double
         part1 = (r1 * Math.Sin(theta)) ^ 2
         part2 = (r2 * Math.Cos(theta)) ^ 2
-        part3 = ((part1 + part2) ^ 0.5) * PI / 2 / num_integrales
-        result = part3
-        Return result
+        Return ((part1 + part2) ^ 0.5) * PI / 2 / num_integrales
     End Function
 
     'procedure de tracé des rectangles élémentaires
